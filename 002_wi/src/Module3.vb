@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Module Module3
+Module modErrorHandling
     'this is used to write an entry to a text based error log
     'if the log does not exist, it will be created
     'you can set the name and path of the error log by changing the gsErrorLogFile
@@ -9,6 +9,15 @@ Module Module3
 
     'use this to override default error log name and location
     Public gsErrorLogFile As String = My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & "_ErrorLog.txt"
+    Public gsProgramLogFile As String = My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & "_ProgramLog.txt"
+
+    'full program logging (006's chkFullLogMode): when off, only the entries written with bAlwaysWrite reach the program log
+    Public gbFullLogMode As Boolean = False
+
+    Public Enum LogDestination
+        Program_Log
+        Error_Log
+    End Enum
 
     ''' <summary>
     ''' Never raises; any failure, such as an unwritable path, returns False instead. ERL defaults
@@ -57,5 +66,20 @@ Module Module3
 
         End Try
 
+    End Function
+
+    ''' <summary>
+    ''' Writes one dated line to the program log (or to the error log file); the line is written
+    ''' when full log mode is on or bAlwaysWrite is set. Never raises.
+    ''' </summary>
+    Public Function WriteToProgramLog(ByVal sText As String, Optional ByVal bAlwaysWrite As Boolean = False, Optional ByVal Destination As LogDestination = LogDestination.Program_Log) As Boolean
+        Try
+            If Not (gbFullLogMode Or bAlwaysWrite) Then Return False
+            Dim sFileName As String = If(Destination = LogDestination.Error_Log, gsErrorLogFile, gsProgramLogFile)
+            System.IO.File.AppendAllText(sFileName, Format(Now, "yyyy-MM-dd HH:mm:ss") & " " & sText & vbCrLf)
+            WriteToProgramLog = True
+        Catch ex As Exception
+            WriteToProgramLog = False
+        End Try
     End Function
 End Module

@@ -41,7 +41,7 @@ Public Class Service1
 
         ' This call is required by the Component Designer.
         InitializeComponent()
-        modErrorHandler.WriteToProgramLog("New")
+        modErrorHandling.WriteToProgramLog("New")
 
         mbOkToClose = False
 
@@ -77,7 +77,7 @@ Public Class Service1
 
 #Region "Event Handlers"
     Private Sub moMyProcess_Exited(ByVal sender As Object, ByVal e As System.EventArgs) Handles moMyProcess.Exited
-        modErrorHandler.WriteToProgramLog("moMyProcess_Exited")
+        modErrorHandling.WriteToProgramLog("moMyProcess_Exited")
         mbProcessClosed = True
     End Sub
 
@@ -92,7 +92,7 @@ Public Class Service1
 
             ' Restarting is decided by polling HasExited, not by the mbProcessClosed flag.
             If moMyProcess.HasExited Then ' Process Closed
-                modErrorHandler.WriteToProgramLog("Restarting Process")
+                modErrorHandling.WriteToProgramLog("Restarting Process")
                 StartMyProcess()
             End If
 
@@ -182,7 +182,7 @@ Public Class Service1
         Dim sPriority As String
 
         Try
-            Call modErrorHandler.WriteToProgramLog("SetMyPriority")
+            Call modErrorHandling.WriteToProgramLog("SetMyPriority")
 
             sPriority = ReadINI("Settings", "Priority", "Idle")
 

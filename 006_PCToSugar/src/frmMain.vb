@@ -3,6 +3,7 @@ Imports System.Data.SqlClient
 Imports System.ServiceProcess
 Imports Microsoft.Win32
 Imports System.Threading
+Imports Timer = System.Windows.Forms.Timer
 Imports System.ComponentModel
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
