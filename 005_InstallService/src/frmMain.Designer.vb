@@ -36,7 +36,7 @@ Partial Class frmMain
         Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel
         Me.ToolStripStatusLabel2 = New System.Windows.Forms.ToolStripStatusLabel
         Me.lblStatus = New System.Windows.Forms.ToolStripStatusLabel
-        Me.scEvbeVioServ = New System.ServiceProcess.ServiceController
+        Me.scEvbeVioServ = New System.ServiceProcess.ServiceController("EvbeVioServ")
         Me.TimerForServices = New System.Windows.Forms.Timer(Me.components)
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
         Me.cmdLoad = New System.Windows.Forms.ToolStripButton
@@ -151,9 +151,8 @@ Partial Class frmMain
         Me.lblStatus.Size = New System.Drawing.Size(29, 17)
         Me.lblStatus.Text = "N/A"
         '
-        'scEvbeVioServ
+        'scEvbeVioServ: named in the constructor, as a ServiceName setter throws where there is no service manager (Mono)
         '
-        Me.scEvbeVioServ.ServiceName = "EvbeVioServ"
         '
         'TimerForServices
         '

@@ -49,10 +49,16 @@ Public Class frmMain
 
             Me.Text = My.Application.Info.AssemblyName & ", v." & My.Application.Info.Version.ToString
 
-            scEvbeVioServ.MachineName = My.Computer.Name
-            ' The timer polls only the name captured here; later edits to the Name box change what
-            ' the buttons act on but not what the status bar shows.
-            scEvbeVioServ.ServiceName = Me.txtName.Text
+            ' A name the controller refuses (empty, or no service manager as on Mono) is logged and
+            ' the status, timer and command-line words still follow.
+            Try
+                scEvbeVioServ.MachineName = My.Computer.Name
+                ' The timer polls only the name captured here; later edits to the Name box change what
+                ' the buttons act on but not what the status bar shows.
+                scEvbeVioServ.ServiceName = Me.txtName.Text
+            Catch ex As Exception
+                WriteToErrorLog(msModuleName, "frmMain_Load", ex.Message, Erl())
+            End Try
             Dim Color As System.Drawing.Color
 
             If File.Exists(msSourceFile) Then
@@ -248,8 +254,8 @@ Public Class frmMain
                                       , "" _
                                       , sUserName _
                                       , sPassword _
-                                      , "" _
-                                      , "")
+                                      , Me.txtTitle.Text _
+                                      , Me.txtDescription.Text)
 
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "cmdInstall_Click", ex.Message, Erl())
@@ -297,6 +303,16 @@ Public Class frmMain
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "cmdExeToLoad_Click", ex.Message, Erl())
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Lets the user pick a file of the given pattern (e.g. "*.exe") into the box; Cancel keeps
+    ''' the box as it was. An empty folder leaves the dialog at its default folder.
+    ''' </summary>
+    Private Sub BrowseMeAFile(ByVal dlgOpen As OpenFileDialog, ByVal txtTarget As TextBox, ByVal sFilter As String, ByVal sInitialFolder As String)
+        dlgOpen.Filter = sFilter & "|" & sFilter
+        dlgOpen.InitialDirectory = sInitialFolder
+        If dlgOpen.ShowDialog(Me) = DialogResult.OK Then txtTarget.Text = dlgOpen.FileName
     End Sub
 
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click

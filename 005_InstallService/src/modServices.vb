@@ -268,8 +268,10 @@ Module modServices
     ''' Returns the exit code as a string only when bWait is True. It returns Nothing when not
     ''' waiting, on failure, or when a timed wait ends before the process exits, because ExitCode
     ''' throws in that case. In batch mode it returns Shell's result.
+    ''' bKillOnTimeOut ends a program still running when a timed wait ends; with False it is left
+    ''' to finish on its own (a slow reader whose results are picked up later).
     ''' </summary>
-    Public Function RunMyProcess(ByVal sProgram As String, ByVal sParameters As String, ByVal bWait As Boolean, ByVal AsBatchFile As Boolean, Optional ByVal WorkingDirectory As String = "", Optional ByVal iTimeOut As Integer = 0)
+    Public Function RunMyProcess(ByVal sProgram As String, ByVal sParameters As String, ByVal bWait As Boolean, ByVal AsBatchFile As Boolean, Optional ByVal WorkingDirectory As String = "", Optional ByVal iTimeOut As Integer = 0, Optional ByVal bKillOnTimeOut As Boolean = False)
 
 
         RunMyProcess = Nothing
@@ -305,8 +307,8 @@ Module modServices
                     If iTimeOut = 0 Then
                         p.WaitForExit()
                     Else
-                        ' iTimeOut is in milliseconds; 0 means wait without limit.
-                        p.WaitForExit(iTimeOut)
+                        ' iTimeOut is in seconds; 0 means wait without limit.
+                        If Not p.WaitForExit(iTimeOut * 1000) And bKillOnTimeOut Then p.Kill()
                     End If
                     RunMyProcess = p.ExitCode.ToString
 
@@ -322,6 +324,49 @@ Module modServices
 
         End Try
 
+    End Function
+
+    ''' <summary>
+    ''' Encloses a path in double quotes, so a command line keeps a path with spaces whole.
+    ''' </summary>
+    Public Function DoubleQuoteMyPath(ByVal sPath As String) As String
+        Return """" & sPath & """"
+    End Function
+
+    Private msPowerShell As String = Environment.GetFolderPath(Environment.SpecialFolder.System) & "\WindowsPowerShell\v1.0\powershell.exe"
+
+    ''' <summary>
+    ''' Lets PowerShell run local scripts (RemoteSigned), as AllowLogOnAsServiceText needs.
+    ''' </summary>
+    Public Function PowerShellSetExecutionPolicy() As Boolean
+        Dim sRV As String = ""
+        PowerShellSetExecutionPolicy = RunMyProcessAndReturnText(msPowerShell, "-NoProfile -Command Set-ExecutionPolicy RemoteSigned -Scope LocalMachine -Force", sRV, 30)
+    End Function
+
+    ''' <summary>
+    ''' Grants sUserName the "Log on as a service" right (SeServiceLogonRight): a PowerShell script
+    ''' exports the user rights with secedit, adds the user's SID and imports them again.
+    ''' </summary>
+    Public Function AllowLogOnAsServiceText(ByVal sUserName As String) As Boolean
+        AllowLogOnAsServiceText = False
+        Try
+            Dim sScript As String = "$sid = (New-Object System.Security.Principal.NTAccount('" & sUserName.Replace("'", "''") & "')).Translate([System.Security.Principal.SecurityIdentifier]).Value" & vbCrLf &
+                "$cfg = Join-Path $env:TEMP 'UserRights.inf'" & vbCrLf &
+                "secedit /export /cfg $cfg /areas USER_RIGHTS" & vbCrLf &
+                "$lines = Get-Content $cfg" & vbCrLf &
+                "if ($lines -match '^SeServiceLogonRight') { $lines = $lines | ForEach-Object { if ($_ -match '^SeServiceLogonRight' -and $_ -notmatch $sid) { $_ + ',*' + $sid } else { $_ } } }" & vbCrLf &
+                "else { $lines = $lines | ForEach-Object { $_; if ($_ -eq '[Privilege Rights]') { 'SeServiceLogonRight = *' + $sid } } }" & vbCrLf &
+                "$lines | Set-Content $cfg -Encoding Unicode" & vbCrLf &
+                "secedit /configure /db (Join-Path $env:TEMP 'UserRights.sdb') /cfg $cfg /areas USER_RIGHTS"
+            Dim sFile As String = Path.Combine(Path.GetTempPath, "AllowLogOnAsService.ps1")
+            Dim sRV As String = ""
+            If WriteTextToFile(sScript, sFile) Then
+                AllowLogOnAsServiceText = RunMyProcessAndReturnText(msPowerShell, "-NoProfile -File " & DoubleQuoteMyPath(sFile), sRV, 60)
+                WriteToProgramLog("AllowLogOnAsServiceText " & sUserName & vbCrLf & sRV)
+            End If
+        Catch ex As Exception
+            WriteToErrorLog(msModuleName, "AllowLogOnAsServiceText", ex.Message, Erl())
+        End Try
     End Function
 
     Public Function WriteTextToFile(ByVal sText As String, ByVal sFile As String) As Boolean
