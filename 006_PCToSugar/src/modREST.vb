@@ -237,7 +237,7 @@ Public Module modREST
 
     End Function
 
-    Public Function RESTBigGet(ByVal sSQL As String) As DataTable
+    Public Function RESTBigGet(ByVal sSQL As String, Optional ByVal NamesAndValues As System.Collections.Specialized.NameValueCollection = Nothing) As DataTable
 
         Dim sResult As String = ""
         Dim dtResults As New DataTable
@@ -271,6 +271,8 @@ Public Module modREST
                 'Set up to do a post ect.php and give it function name variable with the proper value
                 Dim myNameValueCollection As New System.Collections.Specialized.NameValueCollection()
                 myNameValueCollection.Add("sSelect", sSQL)
+                'new SQL takes its values as parameters: each name is bound as @name by the server
+                If NamesAndValues IsNot Nothing Then myNameValueCollection.Add(NamesAndValues)
 
                 Dim responseArray As Byte() = thewebclient.UploadValues(sURL, "POST", myNameValueCollection)
 

@@ -311,7 +311,8 @@ Module modWindows
         End Try
 
     End Sub
-    Public Function RunMyProcessAndReturnText(ByVal sProcToRun As String, ByVal sArgument As String, ByRef sTextReturned As String, Optional ByVal TimeOutInSeconds As Long = 5, Optional ByVal bUseShell As Boolean = False) As Boolean
+    ' Private: the rest of PCToSugar calls the same function in modServices (005), so the calls are not ambiguous.
+    Private Function RunMyProcessAndReturnText(ByVal sProcToRun As String, ByVal sArgument As String, ByRef sTextReturned As String, Optional ByVal TimeOutInSeconds As Long = 5, Optional ByVal bUseShell As Boolean = False) As Boolean
         Dim bRet As Boolean = False
 
         Try
