@@ -97,7 +97,7 @@ Partial Public Class frmMain
             lblRelationIdOnServer.Text = ReadIni(gsIniFileName, "Configuration", "lblRelationIdOnServer", "")
             cboConfiguration.SelectedIndex = (MakeZeroIfNull(ReadIni(gsIniFileName, "Configuration", "cboConfiguration", 2), 2))
 
-            cboExternalIpSearcher.SelectedIndex = MakeZeroIfNull(ReadIni(gsIniFileName, "Configuration", "cboExternalIpSearcher", ""), "")
+            cboExternalIpSearcher.Text = ReadIni(gsIniFileName, "Configuration", "cboExternalIpSearcher", "Opt.1")
 
             chkSfc.Checked = ReadIni(gsIniFileName, "Sfc", "chkSfc", True)
             cboSfc_Hour.Text = ReadIni(gsIniFileName, "Sfc", "cboSfc_Hour", "03")
@@ -131,6 +131,8 @@ Partial Public Class frmMain
             LoadServices()
             LoadAnyDeskAndSessions()
             LoadILO()
+            LoadMikrotikSettings()
+            LoadMikrotikValues()
             LoadTasks()
             LoadPowerShellWindowsUpdate()
 
@@ -170,7 +172,8 @@ Partial Public Class frmMain
             ' A NOSERVICE argument stops TimerService before anything else runs.
             DisableServiceTimer()
             Text = My.Application.Info.AssemblyName & ", v." & My.Application.Info.Version.ToString
-            If IAmElevated() Then
+            gbRunningElevated = IAmElevated()
+            If gbRunningElevated Then
                 WriteToProgramLog("I Am Elevated", False, LogDestination.Program_Log)
                 ' The Boolean is shown as the text "True" or "False".
                 lblRunningElevated.Text = True
@@ -188,6 +191,7 @@ Partial Public Class frmMain
             ' This must run before the first-setup check, because it fills lblStationIDOnServer
             ' from the INI.
             cmdLoad_Click(Nothing, Nothing)
+            ReadInfoFromSugarMON()
 
             If gbRunningElevated Then
 
@@ -243,7 +247,7 @@ Partial Public Class frmMain
                 txtPowerShellUpdateResults.Text = My.Computer.FileSystem.ReadAllText(sFILE)
             End If
 
-            LoadTaskList()
+            LoadTasks()
             ' This runs after the settings and task list are loaded, so it works on the values
             ' just read.
             cmdSaveAll_Click(Nothing, Nothing)

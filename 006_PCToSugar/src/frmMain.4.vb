@@ -379,6 +379,7 @@ Partial Public Class frmMain
 
     Private Sub cmdSaveConfiguration_Click(sender As System.Object, e As System.EventArgs) Handles cmdSaveConfiguration.Click
         Try
+            If ValidateControls() = False Then Exit Sub
             WriteIni(gsIniFileName, "Configuration", "lblRelationIdOnServer", lblRelationIdOnServer.Text)
             WriteIni(gsIniFileName, "Configuration", "AssociatedAccountID", lblAssociatedAccountID.Text)
             WriteIni(gsIniFileName, "Configuration", "AssociatedAccountName", txtAssociatedAccountName.Text)
@@ -388,7 +389,6 @@ Partial Public Class frmMain
             WriteIni(gsIniFileName, "Configuration", "lblStationIDOnServer", lblStationIDOnServer.Text)
 
             WriteIni(gsIniFileName, "Configuration", "cboConfiguration", CStr(cboConfiguration.SelectedIndex))
-            WriteIni(gsIniFileName, "Configuration", "cboExternalIpSearcher", CStr(cboExternalIpSearcher.SelectedIndex))
 
             WriteIni(gsIniFileName, "Sfc", "chkSfc", CStr(chkSfc.Checked))
             WriteIni(gsIniFileName, "Sfc", "cboSfc_Hour", cboSfc_Hour.Text)

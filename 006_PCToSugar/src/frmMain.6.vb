@@ -42,7 +42,7 @@ Partial Public Class frmMain
                         TimerTasks.Enabled = False
                         ' Run the task
                         If RunTaskNow(lvi) = True Then
-                            lvi.SubItems(1).Text = 1
+                            lvi.SubItems(9).Text = 1
                             ' Save the time tracking for Task Scheduler
                             SaveTaskList()
                         End If
