@@ -420,7 +420,9 @@ Partial Public Class frmMain
     Private Sub cmdAssociatedAccountFind_Click(sender As System.Object, e As System.EventArgs) Handles cmdAssociatedAccountFind.Click
         Try
             If frmPickAccount.LoadTheForm(lblAssociatedAccountID.Text, txtAssociatedAccountName.Text, Me) = True Then
-
+                WriteIni(gsIniFileName, "Configuration", "AssociatedAccountID", lblAssociatedAccountID.Text)
+                WriteIni(gsIniFileName, "Configuration", "AssociatedAccountName", txtAssociatedAccountName.Text)
+                cmdReportToServer_Click(Nothing, Nothing)
             End If
 
         Catch ex As Exception

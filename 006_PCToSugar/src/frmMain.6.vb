@@ -62,17 +62,30 @@ Partial Public Class frmMain
 
     Private Sub ReportToServerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _
         ReportToServerToolStripMenuItem.Click
-
+        Try
+            For Each lvi As ListViewItem In lstTasks.SelectedItems
+                lvi.SubItems(ListCol_Tasks.ReportedToServer).Text = IIf(UpdateTaskToServer(lvi.Text, lvi.SubItems(ListCol_Tasks.Result_e).Text, lvi.SubItems(ListCol_Tasks.Date_Start).Text, lvi.SubItems(ListCol_Tasks.Date_End).Text), "1", "0")
+            Next
+            SaveTaskList()
+        Catch ex As Exception
+            WriteToErrorLog(msModuleName, "ReportToServerToolStripMenuItem_Click", ex.Message, Erl)
+        End Try
     End Sub
 
     Private Sub MarkAsRanToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _
         MarkAsRanToolStripMenuItem.Click
-
+        For Each lvi As ListViewItem In lstTasks.SelectedItems
+            lvi.SubItems(ListCol_Tasks.Task_Ran).Text = "1"
+        Next
+        SaveTaskList()
     End Sub
 
     Private Sub MarkAsNotRanToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _
         MarkAsNotRanToolStripMenuItem.Click
-
+        For Each lvi As ListViewItem In lstTasks.SelectedItems
+            lvi.SubItems(ListCol_Tasks.Task_Ran).Text = "0"
+        Next
+        SaveTaskList()
     End Sub
 
     Private Sub ToolStrip1_ItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles _

@@ -14,6 +14,7 @@ Public Class frmPickAccount
             sSql = sSql & " WHERE (`name` IS NOT NULL)   "
             sSql = sSql & " ORDER BY `name`  "
             moAccountDataTable = modREST.RESTBigGet(sSql)
+            DataTableToSeachList(lstSearch, moAccountDataTable, "")
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "LoadList", ex.Message, Erl)
         Finally

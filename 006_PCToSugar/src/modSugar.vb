@@ -320,7 +320,8 @@ Module modSugar
             NVC.Add("last_checked_in", Format(Date.UtcNow, "yyyy-MM-dd HH:mm:ss"))
 
             Dim sReturn As String = RESTInsert("`sugarcrm`.`gr_stations`", NVC)
-            If Not MakeZeroIfNull(sReturn, "") = 0 Then
+            ' No answer ("") is no success.
+            If Not MakeZeroIfNull(sReturn, -1) = 0 Then
                 Exit Function
             End If
             InsertNewStation = True

@@ -86,6 +86,17 @@ CREATE TABLE IF NOT EXISTS gr_stations_tasks (
   KEY idx_station_id (station_id)
 );
 
+-- The contacts of an account; a router's address and login (modMikrotik.GetMyMikrotikFromContacts).
+CREATE TABLE IF NOT EXISTS contacts (
+  id CHAR(36) NOT NULL PRIMARY KEY,
+  account_id CHAR(36) NULL,
+  deleted INT NOT NULL DEFAULT 0,
+  ip_address TEXT NULL,
+  user_name TEXT NULL,
+  user_password TEXT NULL,
+  KEY idx_account_id (account_id)
+);
+
 CREATE TABLE IF NOT EXISTS tblVersion (
   LatestMajor INT NULL, LatestMinor INT NULL, LatestBuild INT NULL, LatestRevision INT NULL
 );
