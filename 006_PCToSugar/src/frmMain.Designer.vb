@@ -1017,7 +1017,7 @@ Partial Class frmMain
         'cboHardDriveInterval
         '
         Me.cboHardDriveInterval.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboHardDriveInterval.Items.AddRange(New Object() {"Every 5 Minutes", "Every 15 Minutes", "Every 30 Minutes", "Every Hour", "Every 2 Hours", "Every 4 Hours", "Every 12 Hours", "Every Day"})
+        Me.cboHardDriveInterval.Items.AddRange(New Object() {"Every 5 Minutes", "Every 15 Minutes", "Every 30 Minutes", "Every Hour", "Every 4 Hours", "Every Day", "Every Week"})
         Me.cboHardDriveInterval.Location = New System.Drawing.Point(190, 95)
         Me.cboHardDriveInterval.Name = "cboHardDriveInterval"
         Me.cboHardDriveInterval.Size = New System.Drawing.Size(150, 21)
@@ -1185,7 +1185,7 @@ Partial Class frmMain
         'cboProcessesInterval
         '
         Me.cboProcessesInterval.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboProcessesInterval.Items.AddRange(New Object() {"Every 5 Minutes", "Every 15 Minutes", "Every 30 Minutes", "Every Hour", "Every 2 Hours", "Every 4 Hours", "Every 12 Hours", "Every Day"})
+        Me.cboProcessesInterval.Items.AddRange(New Object() {"Every 5 Minutes", "Every 15 Minutes", "Every 30 Minutes", "Every Hour", "Every 4 Hours", "Every Day", "Every Week"})
         Me.cboProcessesInterval.Location = New System.Drawing.Point(110, 53)
         Me.cboProcessesInterval.Name = "cboProcessesInterval"
         Me.cboProcessesInterval.Size = New System.Drawing.Size(150, 21)
@@ -1334,7 +1334,7 @@ Partial Class frmMain
         'cboServicesMonitorInterval
         '
         Me.cboServicesMonitorInterval.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboServicesMonitorInterval.Items.AddRange(New Object() {"Every 5 Minutes", "Every 15 Minutes", "Every 30 Minutes", "Every Hour", "Every 2 Hours", "Every 4 Hours", "Every 12 Hours", "Every Day"})
+        Me.cboServicesMonitorInterval.Items.AddRange(New Object() {"Every 5 Minutes", "Every 15 Minutes", "Every 30 Minutes", "Every Hour", "Every 4 Hours", "Every Day", "Every Week"})
         Me.cboServicesMonitorInterval.Location = New System.Drawing.Point(110, 53)
         Me.cboServicesMonitorInterval.Name = "cboServicesMonitorInterval"
         Me.cboServicesMonitorInterval.Size = New System.Drawing.Size(150, 21)
@@ -1714,7 +1714,7 @@ Partial Class frmMain
         'cboIloInterval
         '
         Me.cboIloInterval.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboIloInterval.Items.AddRange(New Object() {"Every 5 Minutes", "Every 15 Minutes", "Every 30 Minutes", "Every Hour", "Every 2 Hours", "Every 4 Hours", "Every 12 Hours", "Every Day"})
+        Me.cboIloInterval.Items.AddRange(New Object() {"Every 5 Minutes", "Every 15 Minutes", "Every 30 Minutes", "Every Hour", "Every 4 Hours", "Every Day", "Every Week"})
         Me.cboIloInterval.Location = New System.Drawing.Point(115, 125)
         Me.cboIloInterval.Name = "cboIloInterval"
         Me.cboIloInterval.Size = New System.Drawing.Size(160, 21)
@@ -2410,7 +2410,7 @@ Partial Class frmMain
         'cboConfiguration
         '
         Me.cboConfiguration.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboConfiguration.Items.AddRange(New Object() {"Every 5 Minutes", "Every 15 Minutes", "Every 30 Minutes", "Every Hour", "Every 2 Hours", "Every 4 Hours", "Every 12 Hours", "Every Day"})
+        Me.cboConfiguration.Items.AddRange(New Object() {"Every 5 Minutes", "Every 15 Minutes", "Every 30 Minutes", "Every Hour", "Every 4 Hours", "Every Day", "Every Week"})
         Me.cboConfiguration.Location = New System.Drawing.Point(215, 165)
         Me.cboConfiguration.Name = "cboConfiguration"
         Me.cboConfiguration.Size = New System.Drawing.Size(150, 21)
