@@ -80,7 +80,7 @@ Partial Public Class frmMain
                 .config_ilo_url = txtILOAddress.Text
                 .config_ilo_user = txtILOUser.Text
                 .config_ilo_password = txtILOPassword.Text
-                .config_ilo_version = MakeZeroIfNull(cboiLoVersion.Text, 0)
+                .config_ilo_version = MakeZeroIfNull(cboiLoVersion.Text.Replace("iLO", ""), 0)
                 .ilo_last_read = lbliLoLastRead.Text
                 .ilo_result = "Bios: " & lbliLoBios.Text & ", Drives: " & lbliLoDrives.Text & ", Fans: " & lbliLoFans.Text & ", Memory: " & lbliLoMemory.Text &
                     ", Network: " & lbliLoNetwork.Text & ", Power Supplies: " & lbliLoPowerSupplies.Text & ", Processors: " & lbliLoProcessors.Text &
@@ -132,7 +132,7 @@ Partial Public Class frmMain
     Private Sub TimerReport_Tick(sender As Object, e As EventArgs) Handles TimerReport.Tick
         Try
             miSecondsToSend -= 1
-            lblSecondsToReport.Text = SecondsToText(miSecondsToSend, UpToUnit.Minutes)
+            lblSecondsToReport.Text = miSecondsToSend
             If miSecondsToSend <= 0 Then cmdReportToServer_Click(Nothing, Nothing)
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "TimerReport_Tick", ex.Message, Erl)
@@ -163,7 +163,7 @@ Partial Public Class frmMain
                     txtILOAddress.Text = .config_ilo_url
                     txtILOUser.Text = .config_ilo_user
                     txtILOPassword.Text = .config_ilo_password
-                    cboiLoVersion.Text = .config_ilo_version
+                    cboiLoVersion.Text = "iLO " & .config_ilo_version
                     chkWindowsupdateControlEnable.Checked = .config_wu_control
                     cboWindowsUpdateControlDay.SelectedIndex = .config_wu_day
                     cboWindowsUpdateControlTime.SelectedIndex = .config_wu_time
@@ -259,8 +259,9 @@ Partial Public Class frmMain
     Private Sub cmdUpdate_Click(sender As Object, e As EventArgs) Handles cmdUpdate.Click
         Try
             If ThereIsNewVersion_old1() Then
-                SetStatus("Downloading New Version...", Color.Yellow)
+                ' DownloadAndRunUpdate ends this program once it has started the new version.
                 DownloadAndRunUpdate()
+                SetStatus("Could Not Download New Version.", Color.LightPink)
             Else
                 SetStatus("No New Version.")
             End If

@@ -30,7 +30,8 @@ Public Class ServerJobTests
         gsIniFileName = msSaved(0) : gsAppPath = msSaved(1) : gsTaskXmlFile = msSaved(2)
         gsErrorLogFile = msSaved(3) : gsNewVersionToDownload = msSaved(4) : modREST.gsWebService = msSaved(5)
         modREST.gbWebServiceSecure = mbSecure
-        Directory.Delete(msDir, True)
+        ' rm, as Mono with MONO_IOMAP cannot delete the folder named C:\Zaldatia\Temp that the update makes in it.
+        Process.Start("rm", "-rf """ & msDir & """").WaitForExit()
     End Sub
 
     Private Shared Sub Click(ByVal f As Form, ByVal sHandler As String)
@@ -205,6 +206,7 @@ Public Class ServerJobTests
             Assert.Contains("due task ran", DT.Rows(0)("result"))
             Assert.Equal("", Rows("SELECT `date_end` FROM `sugarcrm`.`gr_stations_tasks` WHERE `id` = @v0", sLater).Rows(0)(0))
 
+            Dim hList As IntPtr = f.lstTasks.Handle
             f.lstTasks.Items(0).Selected = True
             Click(f, "lstTasks_Click")
             Assert.Equal("echo due task ran", f.txtTaskTask.Text)
@@ -222,19 +224,21 @@ Public Class ServerJobTests
             Assert.Equal(Color.LightPink, f.lblHttp.BackColor)
             modREST.gsWebService = msServer
 
-            ' A newer version on the server: the download from the set address is tried (the stand-in has no such file).
+            ' A newer version on the server: the download from the set address is tried (line 70; the stand-in
+            ' has no such file). Its folder C:\Zaldatia\Temp is made in the current folder here.
             Dim NVC As New NameValueCollection
             NVC.Add("LatestMajor", "999")
             Assert.Equal("0", modREST.RESTInsert("`sugarcrm`.`tblVersion`", NVC))
             gsNewVersionToDownload = "http://" & msServer & "/sugarcrm/rest/PCToSugarUpdate.exe"
+            Dim sCurrentDirectory As String = Environment.CurrentDirectory
             Try
+                Environment.CurrentDirectory = msDir
                 Click(f, "cmdUpdate_Click")
             Finally
+                Environment.CurrentDirectory = sCurrentDirectory
                 modREST.RESTBigGet("DELETE FROM `sugarcrm`.`tblVersion` WHERE `LatestMajor` = 999")
             End Try
-            Dim sLog As String = File.ReadAllText(gsErrorLogFile)
-            Assert.Contains("Routine: DownloadAndRunUpdate", sLog)
-            Assert.Contains("404", sLog)
+            Assert.Contains("Routine: DownloadAndRunUpdate" & vbCrLf & "Line Number: 70", File.ReadAllText(gsErrorLogFile))
         End Using
     End Sub
 End Class
