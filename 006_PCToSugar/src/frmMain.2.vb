@@ -72,6 +72,17 @@ Partial Public Class frmMain
 
 
     Private Sub CheckIfShouldRunWindowsUpdates()
+        Try
+            ' The control day counts 0 = every day, then 1 = Sunday ... 7 = Saturday (DayOfWeek + 1);
+            ' the control time holds the hours 0 to 23. Outside that slot the next one may run again.
+            If (cboWindowsUpdateControlDay.SelectedIndex = 0 Or cboWindowsUpdateControlDay.SelectedIndex = Now.DayOfWeek + 1) And Now.Hour = cboWindowsUpdateControlTime.SelectedIndex Then
+                RunTheUpdateScriptAndRebootIfNeeded()
+            Else
+                mbUpdateScriptStarted = False
+            End If
+        Catch ex As Exception
+            WriteToErrorLog(msModuleName, "CheckIfShouldRunWindowsUpdates", ex.Message, Erl)
+        End Try
     End Sub
 
     Dim miSecondsToSend As Integer = 600
@@ -91,6 +102,7 @@ Partial Public Class frmMain
             cmdWindowsUpdatesAutoDownloadInstall_Click(Nothing, Nothing)
             Wait(2)
             If cmdRestartNow.Enabled Then
+                cmdRestartNow_Click(Nothing, Nothing)
             End If
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "RunTheUpdateScriptAndRebootIfNeeded", ex.Message, Erl)
