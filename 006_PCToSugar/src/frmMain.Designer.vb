@@ -3563,6 +3563,7 @@ Partial Class frmMain
         '
         'TimerWindowsUpdateReadStatus
         '
+        Me.TimerWindowsUpdateReadStatus.Enabled = True
         Me.TimerWindowsUpdateReadStatus.Interval = 60000
         '
         'TimerWindowsUpdateControl
@@ -3571,6 +3572,7 @@ Partial Class frmMain
         '
         'TimerRebootRequired
         '
+        Me.TimerRebootRequired.Enabled = True
         Me.TimerRebootRequired.Interval = 60000
         '
         'TimerProtocol
