@@ -3,6 +3,7 @@ Public Class frmMain
     Private miRetries As Integer = 0
     Private miSeconds As Integer = 60
     Private miKill As Integer = 300
+    Private msIniFileName As String = gsIniFileName
     Public Function SetStatus(sText As String, Optional cBackColor As Color = Nothing) As Boolean
         Dim Success As Boolean = False
         Try
@@ -63,6 +64,23 @@ Public Class frmMain
         End Try
     End Sub
 
+    Public Function WaitForPageToComplete(oBrowser As WebBrowser, sUrlPart As String, bCaseSensitive As Boolean, iTimeOutSeconds As Integer) As Boolean
+        Dim Success As Boolean = False
+        Try
+            Dim sw As New Stopwatch
+            sw.Start()
+            ' DocumentCompleted puts the reached address in the browser's Tag; Navigating clears it.
+            While Not Success AndAlso sw.ElapsedMilliseconds < (iTimeOutSeconds * 1000)
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+                Dim sReached As String = oBrowser.Tag & ""
+                If bCaseSensitive Then Success = sReached.Contains(sUrlPart) Else Success = sReached.ToUpper.Contains(sUrlPart.ToUpper)
+            End While
+        Catch ex As Exception
+            WriteToErrorLog(msModuleName, "WaitForPageToComplete", ex.Message, Erl)
+        End Try
+        Return Success
+    End Function
 
     Private Sub OpenToolStripButton_Click(sender As Object, e As EventArgs) Handles OpenToolStripButton.Click
         Try
