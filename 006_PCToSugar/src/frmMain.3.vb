@@ -16,7 +16,8 @@ Partial Public Class frmMain
             Select Case WhatToUpdfate
                 Case StuffToUpdate.AnyDeskAndSessions
                     ' Here the reader runs before the status is set, unlike the other cases.
-                    RunMyProcess(gsAppPath & "\asi.exe", "", True, False, "", 5, True)
+                    ' Path.Combine: the program finds its own DLLs beside it only from a path in the system's separator.
+                    RunMyProcess(IO.Path.Combine(gsAppPath, "ASi.exe"), "", True, False, "", 5, True)
                     SetStatus("Updating AnyDesk and Sessions...", Color.Yellow)
                     LoadAnyDeskAndSessions()
                     SetStatus("Done Updating AnyDesk and Sessions.")
@@ -98,6 +99,7 @@ Partial Public Class frmMain
             cboConfiguration.SelectedIndex = (MakeZeroIfNull(ReadIni(gsIniFileName, "Configuration", "cboConfiguration", 2), 2))
 
             cboExternalIpSearcher.Text = ReadIni(gsIniFileName, "Configuration", "cboExternalIpSearcher", "Opt.1")
+            chkFullLogMode.Checked = ReadIni(gsIniFileName, "Configuration", "chkFullLogMode", False)
 
             chkSfc.Checked = ReadIni(gsIniFileName, "Sfc", "chkSfc", True)
             cboSfc_Hour.Text = ReadIni(gsIniFileName, "Sfc", "cboSfc_Hour", "03")

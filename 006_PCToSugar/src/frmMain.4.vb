@@ -603,7 +603,8 @@ Partial Public Class frmMain
         ' The test is started only after the user confirms, because it uses the available
         ' bandwidth.
         If MsgBox(sMsg, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            Call RunMyProcess(gsAppPath & "\SyvoDor.exe", "", True, False, "", 90, True)
+            ' Path.Combine: the program finds its own DLLs beside it only from a path in the system's separator.
+            Call RunMyProcess(IO.Path.Combine(gsAppPath, "SyvoDor.exe"), "", True, False, "", 90, True)
             Call LoadThisComputer()
 
         End If
