@@ -3,6 +3,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
+<Collection("PCToSugar")>
 Public Class TaskTimerTests
 
     <Fact>
