@@ -270,6 +270,7 @@ Public Class frmAsi
             Dim sTemp As String = sHold.Substring(lLoc, lLoc2 - lLoc).Trim.Replace(" ", "")
 
             gsLocation = "https://www.google.com/maps/@" & sTemp & ",15z"
+            WriteIniValue("ThisComputer", "gsLocation", gsLocation)
             bRetval = True
 
         Catch ex As Exception

@@ -244,6 +244,7 @@ Partial Public Class frmMain
             End If
 
             lblISP.Text = ReadIniValue("ThisComputer", "lblISP", "N/A")
+            gsLocation = ReadIniValue("ThisComputer", "gsLocation", "")
             lblIspCity.Text = ReadIniValue("ThisComputer", "lblIspCity", "N/A")
             lblExternalIP.Text = ReadIniValue("ThisComputer", "lblExternalIP", "N/A")
             ' The internet speed comes from the Settings section, not from ThisComputer.
