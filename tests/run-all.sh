@@ -10,4 +10,4 @@ bash stubs/SugarRest/start.sh "$SUGARREST_PORT" > /tmp/sugarrest.log 2>&1 &
 SUGARREST_PID=$!
 trap 'kill $SUGARREST_PID 2>/dev/null || true; [ -n "$MARIADB_WAS_UP" ] || service mariadb stop > /dev/null 2>&1 || true' EXIT
 for i in $(seq 60); do curl -s "127.0.0.1:$SUGARREST_PORT/sugarcrm/rest/check.php" | grep -qx 2 && break; sleep 1; done
-MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" dotnet test ToolSuite.slnx --no-build
+MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" dotnet test ToolSuite.slnx --no-build -m:1
