@@ -3577,6 +3577,7 @@ Partial Class frmMain
         '
         'TimerProtocol
         '
+        Me.TimerProtocol.Enabled = True
         Me.TimerProtocol.Interval = 60000
         '
         'TimerWindowsUpdatesPowerShell
