@@ -11,7 +11,7 @@ Module modErrorHandling
     Public gsErrorLogFile As String = My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & "_ErrorLog.txt"
     Public gsProgramLogFile As String = My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & "_ProgramLog.txt"
 
-    'full program logging (006's chkFullLogMode): when off, only the entries written with bAlwaysWrite reach the program log
+    'full program logging (006's chkFullLogMode): when off, the entries written with bAlwaysWrite False are left out
     Public gbFullLogMode As Boolean = False
 
     Public Enum LogDestination
@@ -69,10 +69,10 @@ Module modErrorHandling
     End Function
 
     ''' <summary>
-    ''' Writes one dated line to the program log (or to the error log file); the line is written
-    ''' when full log mode is on or bAlwaysWrite is set. Never raises.
+    ''' Writes one dated line to the program log (or to the error log file); a call with no flag is
+    ''' always written, one with bAlwaysWrite False only when full log mode is on. Never raises.
     ''' </summary>
-    Public Function WriteToProgramLog(ByVal sText As String, Optional ByVal bAlwaysWrite As Boolean = False, Optional ByVal Destination As LogDestination = LogDestination.Program_Log) As Boolean
+    Public Function WriteToProgramLog(ByVal sText As String, Optional ByVal bAlwaysWrite As Boolean = True, Optional ByVal Destination As LogDestination = LogDestination.Program_Log) As Boolean
         Try
             If Not (gbFullLogMode Or bAlwaysWrite) Then Return False
             Dim sFileName As String = If(Destination = LogDestination.Error_Log, gsErrorLogFile, gsProgramLogFile)

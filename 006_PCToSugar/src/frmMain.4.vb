@@ -145,6 +145,7 @@ Partial Public Class frmMain
                 WriteIni(gsIniFileName, "ILO", "txtILOUser", txtILOUser.Text)
                 WriteIni(gsIniFileName, "ILO", "cboiLoVersion", cboiLoVersion.Text)
                 WriteIni(gsIniFileName, "ILO", "cboIloInterval", CStr(cboIloInterval.SelectedIndex))
+                WriteIni(gsIniFileName, "AnyDeskActiveSessionsAndILO", "chkAnyDeskKeepUpToDate", CStr(chkAnyDeskKeepUpToDate.Checked))
 
                 If chkILORead.Checked = True Then
                     ' The ILO task runs under the service user name and password, not SYSTEM. This
@@ -221,6 +222,11 @@ Partial Public Class frmMain
 
     Private Sub cmdServiceInstall_Click(sender As System.Object, e As System.EventArgs) Handles cmdServiceInstall.Click
         Try
+            ' As 005's Install: the suite's service host (003, shipped as InstallUtil.blank) becomes <service name>.exe,
+            ' an existing one is kept, and its MyService.ini names this program as the one to keep running.
+            Dim sHost As String = gsAppPath & "\" & txtServiceServiceName.Text & ".exe"
+            If Not IO.File.Exists(sHost) Then IO.File.Copy(gsAppPath & "\InstallUtil.blank", sHost)
+            WriteIni(gsAppPath & "\MyService.ini", "Settings", "ExeToLoad", gsAppPath & "\PCToSugar.exe")
             If ServiceControl(txtServiceServiceName.Text, ServiceFunction_enum.Install_e, Me, "", txtServiceUserName.Text, txtServicePassword.Text, txtServiceDisplayName.Text, txtServiceDescription.Text) Then
                 ' The status timer starts only when the install reports success.
                 TimerService.Enabled = True

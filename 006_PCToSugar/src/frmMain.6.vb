@@ -119,7 +119,7 @@ Partial Public Class frmMain
                     If chkSfc.Checked Then
                         ' Add task to task scheduler
                         sCmd =
-                            "SCHTASKS /Create /RU ""NT AUTHORITY\SYSTEM"" /SC DAILY /ST " & Format(Val(cboSfc_Hour.Text), "00") & ":" &
+                            "SCHTASKS /Create /F /RU ""NT AUTHORITY\SYSTEM"" /SC DAILY /ST " & Format(Val(cboSfc_Hour.Text), "00") & ":" &
                             GetRandomNumber(15, 45) & " /RL HIGHEST /TN Zaldatia\" & sTaskName & " /TR " &
                             FormatMyCommand(gsAppPath & "\RunSfc.bat", "")
                     End If

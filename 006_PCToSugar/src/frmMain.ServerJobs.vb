@@ -196,7 +196,7 @@ Partial Public Class frmMain
             ' The columns in the order of ListCol_Tasks; a task with an end date has run and was reported.
             Dim sSQL As String = ""
             sSQL += " SELECT `id`, `date_time_to_run_at`, `name`, `task`, `result`, `command_type`, `date_start`, `date_end`, "
-            sSQL += " IF(`date_end` IS NULL, 0, 1) AS `reported_to_server`, IF(`date_end` IS NULL, 0, 1) AS `task_ran`, NULL AS `seconds_to_run` "
+            sSQL += " IF(`date_end` IS NULL, 0, 1) AS `reported_to_server`, IF(`date_end` IS NULL, 0, 1) AS `task_ran`, `seconds_to_run` "
             sSQL += " FROM `sugarcrm`.`gr_stations_tasks` "
             sSQL += " WHERE `station_id` = @station_id AND `deleted` = 0 ORDER BY `date_time_to_run_at` "
             Dim NVC As New Specialized.NameValueCollection

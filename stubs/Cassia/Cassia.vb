@@ -79,8 +79,11 @@ Public Class ITerminalServicesSession
         Server = oServer
         UserName = g(1).Value
         WindowStationName = g(2).Value
+        ' `who` prints 2026-12-15 23:15 in a UTF-8 locale and Dec 15 23:15 (no year) in the C locale;
+        ' a login without a year lies in the past, so one that would fall later than now is last year's.
         Dim dLogin As DateTime
-        If DateTime.TryParse(Text.RegularExpressions.Regex.Replace(g(3).Value, "\s+", " "), Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dLogin) Then
+        If DateTime.TryParseExact(Text.RegularExpressions.Regex.Replace(g(3).Value, "\s+", " "), {"yyyy-MM-dd HH:mm", "MMM d HH:mm"}, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dLogin) Then
+            If dLogin > DateTime.Now Then dLogin = dLogin.AddYears(-1)
             LoginTime = dLogin
             ConnectTime = dLogin
         End If

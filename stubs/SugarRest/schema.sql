@@ -83,6 +83,7 @@ CREATE TABLE IF NOT EXISTS gr_stations_tasks (
   result MEDIUMTEXT NULL,
   date_start DATETIME NULL,
   date_end DATETIME NULL,
+  seconds_to_run INT NULL,
   KEY idx_station_id (station_id)
 );
 

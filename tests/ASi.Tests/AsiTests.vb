@@ -51,14 +51,14 @@ Public Class AsiTests
         ' A `who` of the test's own, first on PATH, stands for this machine's login records.
         Dim sBin As String = Path.Combine(Path.GetTempPath, "asi_who_" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(sBin)
-        File.WriteAllText(Path.Combine(sBin, "who"), "#!/bin/sh" & vbLf & "echo 'alice    pts/3        2024-05-01 10:00 00:05        4321 (192.0.2.44)'" & vbLf)
+        File.WriteAllText(Path.Combine(sBin, "who"), "#!/bin/sh" & vbLf & "echo 'alice    pts/3        2024-05-01 10:00 00:05        4321 (192.0.2.44)'" & vbLf & "echo 'bob      pts/4        Jan  1 00:00   .          4400'" & vbLf)
         Process.Start("chmod", "+x " & Path.Combine(sBin, "who")).WaitForExit()
         Dim sOldPath As String = Environment.GetEnvironmentVariable("PATH")
         Environment.SetEnvironmentVariable("PATH", sBin & ":" & sOldPath)
         Try
             Using frm As New ASi.frmAsi
                 CallForm(frm, "LoadActiveSessionList")
-                Assert.Equal(1, frm.lstActiveSessions.Items.Count)
+                Assert.Equal(2, frm.lstActiveSessions.Items.Count)
             End Using
         Finally
             Environment.SetEnvironmentVariable("PATH", sOldPath)
@@ -74,6 +74,8 @@ Public Class AsiTests
         Assert.Equal("192.0.2.44", oRow("ClientIP_e"))
         Assert.Equal("2024-05-01 10:00:00", oRow("LoginTime_e"))
         Assert.Equal("pts/3", oRow("WindowStationName_e"))
+        ' the C locale's form, with no year
+        Assert.Equal(Now.Year & "-01-01 00:00:00", ds.Tables("Table1").Rows(1)("LoginTime_e"))
         ' read back as PCToSugar's LoadAnyDeskAndSessions does
         Dim lst As New System.Windows.Forms.ListView
         Assert.True(ASi.modXML.XMLToListView(lst, msDir & "\ActiveSessions.xml", True))

@@ -21,6 +21,7 @@ Public Class ServiceTests
         File.WriteAllText(sScript, "#!/bin/sh" & vbLf & "sleep 60" & vbLf)
         Process.Start("chmod", "+x " & sScript).WaitForExit()
         File.WriteAllText(msIni, "[Settings]" & vbCrLf & "ExeToLoad=" & sScript & vbCrLf & "Priority=Normal" & vbCrLf)
+        modErrorHandling.gsProgramLogFile = sScript & ".log"
         Dim oService As New Service1
         CallService(oService, "OnStart", New Object() {New String() {}})
         Try
@@ -39,7 +40,12 @@ Public Class ServiceTests
             CallService(oService, "OnStop")
         End Try
         Assert.True(ChildProcess(oService).WaitForExit(5000))
+        Dim sLog As String = File.ReadAllText(sScript & ".log")
+        For Each sLine As String In {"On Start", "StartMyProcess", "Restarting Process", "OnStop"}
+            Assert.Contains(" " & sLine & vbCrLf, sLog)
+        Next
         File.Delete(sScript)
+        File.Delete(sScript & ".log")
     End Sub
 
     <Fact>

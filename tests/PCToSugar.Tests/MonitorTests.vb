@@ -20,7 +20,7 @@ Public Class MonitorTests
         Directory.CreateDirectory(msTemp)
         ' Copied once a run: the assemblies this test already loaded are never overwritten.
         Dim sBin As String = Path.Combine(msRoot, "bin")
-        For Each sFile As String In Directory.GetFiles(sBin, "*.dll").Concat({"pcreader.exe", "ilo.exe", "MikroRead.exe", "ASi.exe"}.Select(Function(s) Path.Combine(sBin, s)))
+        For Each sFile As String In Directory.GetFiles(sBin, "*.dll").Concat({"pcreader.exe", "ilo.exe", "MikroRead.exe", "ASi.exe", "InstallUtil.blank", "RunILO.bat"}.Select(Function(s) Path.Combine(sBin, s)))
             Dim sCopy As String = Path.Combine(gsAppPath, Path.GetFileName(sFile))
             If Not File.Exists(sCopy) Then File.Copy(sFile, sCopy)
         Next
@@ -193,6 +193,9 @@ Public Class MonitorTests
             Assert.Equal("secret", DecryptString(Key("ILO", "txtILOPassword")))
             Assert.NotEqual("secret", Key("ILO", "txtILOPassword"))
             Assert.Contains("/SC DAILY", Task("Refresh_ILO"))
+            ' the task's RunILO.bat reads the iLO through ilo.exe beside it
+            Process.Start("sh", Path.Combine(gsAppPath, "RunILO.bat")).WaitForExit()
+            Assert.Contains("ilo.test", Key("ILO", "gsIloReading_Bios"))
             Click(f, "cmdRefreshILO_Click")
             Assert.Contains("ilo.test", f.lbliLoBios.Text)
             Assert.NotEqual("N/A", f.lbliLoLastRead.Text)
@@ -220,6 +223,7 @@ Public Class MonitorTests
             f.txtServiceServiceName.Text = "MonitorTestsService"
             f.txtMikrotik_IP.Text = "router.test"
             f.chkFullLogMode.Checked = True
+            f.chkAnyDeskKeepUpToDate.Checked = True
             Click(f, "cmdSaveAll_Click")
         End Using
         Assert.Equal("MonitorTests PC", Key("Configuration", "FriendlyName"))
@@ -234,6 +238,15 @@ Public Class MonitorTests
             Click(f, "cmdLoad_Click")
             Assert.True(gbFullLogMode)
             Assert.Equal({"svcuser", "pw", "False", "MonitorTestsService"}, {f.txtServiceUserName.Text, f.txtServicePassword.Text, CStr(f.rbServiceAsSystem.Checked), f.txtServiceServiceName.Text})
+            Assert.True(f.chkAnyDeskKeepUpToDate.Checked)
+            ' saved again at another hour, the SFC task is replaced
+            f.cboSfc_Hour.Text = "05"
+            Click(f, "cmdSfcSave_Click")
+            Assert.Contains("/ST 05:", Task("Run_Sfc"))
+            ' Install: the service host (003) as MonitorTestsService.exe, told to keep PCToSugar.exe running
+            Click(f, "cmdServiceInstall_Click")
+            Assert.True(File.Exists(Path.Combine(gsAppPath, "MonitorTestsService.exe")))
+            Assert.EndsWith("PCToSugar.exe", ReadIni(Path.Combine(gsAppPath, "MyService.ini"), "Settings", "ExeToLoad", "missing"))
 
             Click(f, "cmdRefreshEverything_Click")
             Assert.Equal(Environment.MachineName, f.lblComputerName.Text)

@@ -189,8 +189,9 @@ Public Class ServerJobTests
     Public Sub Tasks_AreListed_ADueOneRunsOnceAndItsResultReachesTheServer()
         Using f As frmMain = RegisteredForm()
             Dim sStation As String = f.lblStationIDOnServer.Text
+            ' The due task closes its output and goes on running: it is waited for its seconds_to_run (5), not 60.
             Dim sDue As String = Insert("gr_stations_tasks", "station_id", sStation, "date_time_to_run_at", Format(Now.AddMinutes(-1), "yyyy-MM-dd HH:mm:ss"),
-                                        "name", "Due", "task", "echo due task ran", "command_type", "Program")
+                                        "name", "Due", "task", "sh -c ""echo due task ran; exec >&-; sleep 20""", "command_type", "Program", "seconds_to_run", "5")
             Dim sLater As String = Insert("gr_stations_tasks", "station_id", sStation, "date_time_to_run_at", Format(Now.AddDays(1), "yyyy-MM-dd HH:mm:ss"),
                                           "name", "Later", "task", "echo later", "command_type", "Program")
             Click(f, "cmdTasksGet_Click")
@@ -199,7 +200,9 @@ Public Class ServerJobTests
             XMLToListView(lstSaved, gsTaskXmlFile, True)
             Assert.Equal(2, lstSaved.Items.Count)
 
+            Dim oWatch As Stopwatch = Stopwatch.StartNew
             Click(f, "TimerTasks_Tick")
+            Assert.InRange(oWatch.Elapsed.TotalSeconds, 4, 15)
             Assert.Equal({"1", "1"}, {f.lstTasks.Items(0).SubItems(8).Text, f.lstTasks.Items(0).SubItems(9).Text})
             Assert.Equal("0", f.lstTasks.Items(1).SubItems(9).Text)
             Dim DT As DataTable = Rows("SELECT `result`, `date_end` FROM `sugarcrm`.`gr_stations_tasks` WHERE `id` = @v0", sDue)
@@ -209,13 +212,13 @@ Public Class ServerJobTests
             Dim hList As IntPtr = f.lstTasks.Handle
             f.lstTasks.Items(0).Selected = True
             Click(f, "lstTasks_Click")
-            Assert.Equal("echo due task ran", f.txtTaskTask.Text)
+            Assert.Equal("sh -c ""echo due task ran; exec >&-; sleep 20""", f.txtTaskTask.Text)
             Assert.Contains("due task ran", f.txtTaskResult.Text)
         End Using
     End Sub
 
     <Fact>
-    Public Sub Connectivity_ShowsUpAndDown_AndANewerVersionIsDownloaded()
+    Public Sub Connectivity_ShowsUpAndDown_AndANewerVersionLeadsToTheDownload()
         Using f As New frmMain
             Click(f, "cmdCheckConnectivity_Click")
             Assert.Equal(Color.LightGreen, f.lblHttp.BackColor)
@@ -224,8 +227,8 @@ Public Class ServerJobTests
             Assert.Equal(Color.LightPink, f.lblHttp.BackColor)
             modREST.gsWebService = msServer
 
-            ' A newer version on the server: the download from the set address is tried (line 70; the stand-in
-            ' has no such file). Its folder C:\Zaldatia\Temp is made in the current folder here.
+            ' A newer version on the server leads to the download step (line 70), which fails there at the
+            ' drive-letter path C:\Zaldatia\Temp\..., before any request is sent.
             Dim NVC As New NameValueCollection
             NVC.Add("LatestMajor", "999")
             Assert.Equal("0", modREST.RESTInsert("`sugarcrm`.`tblVersion`", NVC))
