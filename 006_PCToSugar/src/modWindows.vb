@@ -57,9 +57,8 @@ Module modWindows
         Try
             Dim mBuffer As String
             mBuffer = Space(260)
-            GetShortPathName(sFullLongPath, mBuffer, Len(mBuffer))
-            Console.WriteLine(mBuffer)
-            Console.ReadLine()
+            ' The call returns the length of the short path it wrote into the buffer (0 on failure).
+            sRet = Left(mBuffer, GetShortPathName(sFullLongPath, mBuffer, Len(mBuffer)))
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "GetShortFileName", ex.Message, Erl())
         End Try
@@ -270,6 +269,7 @@ Module modWindows
                 ' intact.
                 Dim sCmd As String = "del /F /S /Q """ & sFolder & "\*.*"""
                 RunThisCoomandInAnotherThread(sCmd, True)
+                bReturn = True
             End If
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "DeleteContentOfFolderUsingDOS", ex.Message, Erl())
@@ -336,6 +336,7 @@ Module modWindows
             sTextReturned = p.StandardOutput.ReadToEnd
 
             p.WaitForExit(TimeOutInSeconds)
+            p.Dispose()
             p = Nothing
             bRet = True
         Catch ex As Exception
@@ -365,6 +366,7 @@ Module modWindows
             oLink.WorkingDirectory = oShell.ExpandEnvironmentStrings(oFso.Directory.ToString)
             oLink.WindowStyle = 4
             oLink.Save()
+            bReturn = True
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "CreateDesktopShortcut", ex.Message, Erl())
             bReturn = False
@@ -444,6 +446,7 @@ Module modWindows
 
                     Dim childProcess As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessById(pid)
                     childProcess.Kill()
+                    childProcess.Dispose()
                 End If
             Next
         End If
@@ -460,7 +463,8 @@ Module modWindows
             readText = [oR].ReadToEnd()
             ' Embedded NUL characters are dropped so the text can be used as an ordinary string.
             readText = readText.Replace(vbNullChar, "")
-            readText = readText.Replace(vbCr, vbCrLf)
+            ' A lone CR (sfc's progress lines) becomes CR LF; a CR LF already there stays one line break.
+            readText = readText.Replace(vbCrLf, vbCr).Replace(vbCr, vbCrLf)
             oReadText = readText
 
             'Close all streams and file readers so user can delete zip file.

@@ -308,31 +308,32 @@ Module modWindowsUpdate
             ' all the writes that follow it.
             If EnableUpdates = True Then
                 If AsPolicy = True Then
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").SetValue("AUOptions", 4)
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").SetValue("NoAutoUpdate", 0)
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").SetValue("ScheduledInstallDay", ScheduledInstallDay)
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").SetValue("ScheduledInstallTime", ScheduledInstallTime)
+                    My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").SetValue("AUOptions", 4)
+                    My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").SetValue("NoAutoUpdate", 0)
+                    My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").SetValue("ScheduledInstallDay", ScheduledInstallDay)
+                    My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").SetValue("ScheduledInstallTime", ScheduledInstallTime)
                 Else
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\WindowsUpdate\Auto Update").SetValue("AUOptions", 4)
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\WindowsUpdate\Auto Update").SetValue("ScheduledInstallDay", ScheduledInstallDay)
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\WindowsUpdate\Auto Update").SetValue("ScheduledInstallTime", ScheduledInstallTime)
+                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\WindowsUpdate\Auto Update", True).SetValue("AUOptions", 4)
+                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\WindowsUpdate\Auto Update", True).SetValue("ScheduledInstallDay", ScheduledInstallDay)
+                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\WindowsUpdate\Auto Update", True).SetValue("ScheduledInstallTime", ScheduledInstallTime)
                     ' With the policy WindowsUpdate key removed, ReadAutoUpdateMode finds no
                     ' policy and falls back to this local key.
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft\Windows").DeleteSubKey("WindowsUpdate")
+                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft\Windows", True).DeleteSubKeyTree("WindowsUpdate", False)
                 End If
             Else
                 If AsPolicy = True Then
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").DeleteSubKey("AUOptions")
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").SetValue("NoAutoUpdate", 1)
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").DeleteSubKey("ScheduledInstallDay")
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").DeleteSubKey("ScheduledInstallTime")
+                    My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").DeleteValue("AUOptions", False)
+                    My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").SetValue("NoAutoUpdate", 1)
+                    My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").DeleteValue("ScheduledInstallDay", False)
+                    My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Policies\Microsoft\Windows\WindowsUpdate\AU").DeleteValue("ScheduledInstallTime", False)
                 Else
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\WindowsUpdate\Auto Update").SetValue("AUOptions", 1)
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\WindowsUpdate\Auto Update").SetValue("ScheduledInstallDay", ScheduledInstallDay)
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\WindowsUpdate\Auto Update").SetValue("ScheduledInstallTime", ScheduledInstallTime)
-                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft\Windows").DeleteSubKey("WindowsUpdate")
+                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\WindowsUpdate\Auto Update", True).SetValue("AUOptions", 1)
+                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\WindowsUpdate\Auto Update", True).SetValue("ScheduledInstallDay", ScheduledInstallDay)
+                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\WindowsUpdate\Auto Update", True).SetValue("ScheduledInstallTime", ScheduledInstallTime)
+                    My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Policies\Microsoft\Windows", True).DeleteSubKeyTree("WindowsUpdate", False)
                 End If
             End If
+            Suceess = True
 
         Catch ex As Exception
             modErrorHandling.WriteToErrorLog(msModuleName, "WriteUpdateOptions", ex.Message, Erl)

@@ -170,6 +170,22 @@ Public Class MonitorTests
     End Sub
 
     <Fact>
+    Public Sub SfcScanNow_ShowsTheResultFileLineForLine()
+        ' No cmd.exe here: the scan fails to start and is logged, and the result file sfc left is shown.
+        Dim sResult As String = "Beginning system scan." & vbCrLf & "Verification 100% complete." & vbCrLf
+        Dim sFile As String = Path.Combine(gsAppPath, "SfcResult.txt")
+        File.WriteAllText(sFile, sResult)
+        Try
+            Using f As New frmMain
+                Click(f, "cmdSfcScanNow_Click")
+                Assert.StartsWith(sResult & vbCrLf & vbCrLf & "Scan Finished @ ", f.txtSfcResult.Text)
+            End Using
+        Finally
+            File.Delete(sFile)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AnyDeskAndSessions_RunsAsiAndShowsItsSessionsAndKeys()
         Using f As New frmMain
             Click(f, "cmdRefreshAnyDeskGet_Click")
