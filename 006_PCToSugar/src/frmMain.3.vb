@@ -203,11 +203,12 @@ Partial Public Class frmMain
                     WriteToProgramLog("Arguments Specified: " & ArgumentsToString(), False, LogDestination.Program_Log)
                     For Each arg As String In My.Application.CommandLineArgs
                         ' This is a case-insensitive substring match, so any argument containing
-                        ' FIRSTTIME triggers setup and then Close.
+                        ' FIRSTTIME triggers setup and then Close, which ends the load.
                         If arg.ToUpper.Contains("FIRSTTIME") Then
                             WriteToProgramLog("Running for the first time", False, LogDestination.Program_Log)
                             RunFirstSetup()
                             Close()
+                            Exit Sub
                         End If
                     Next
                 Else

@@ -65,20 +65,24 @@ Partial Public Class frmMain
 
     Try
       TimerShowPowerShellUpdateWindow.Enabled = True
-      Dim ProcessWithArgs As New Process()
-      ProcessWithArgs.StartInfo.FileName = "powershell.exe"
-      ProcessWithArgs.StartInfo.Arguments = msPowerShellScript
-      ProcessWithArgs.StartInfo.RedirectStandardOutput = True
-      ProcessWithArgs.StartInfo.RedirectStandardError = True
-      ProcessWithArgs.StartInfo.UseShellExecute = False
-      ProcessWithArgs.StartInfo.CreateNoWindow = mbPowerShellShowWindow
-      ProcessWithArgs.StartInfo.WindowStyle = ProcessWindowStyle.Minimized
-      ProcessWithArgs.Start()
-      ' The id is kept so the timer can copy it to lblCurrentProcessID, which
-      ' chkPsUpdateShowWindow_Click reads back.
-      miCurrentProcessID = ProcessWithArgs.Id
-      msPowerShellResult = ProcessWithArgs.StandardOutput.ReadToEnd()
-      msPowerShellError = ProcessWithArgs.StandardError.ReadToEnd()
+      Using ProcessWithArgs As New Process()
+        ProcessWithArgs.StartInfo.FileName = "powershell.exe"
+        ProcessWithArgs.StartInfo.Arguments = msPowerShellScript
+        ProcessWithArgs.StartInfo.RedirectStandardOutput = True
+        ProcessWithArgs.StartInfo.RedirectStandardError = True
+        ProcessWithArgs.StartInfo.UseShellExecute = False
+        ProcessWithArgs.StartInfo.CreateNoWindow = mbPowerShellShowWindow
+        ProcessWithArgs.StartInfo.WindowStyle = ProcessWindowStyle.Minimized
+        ProcessWithArgs.Start()
+        ' The id is kept so the timer can copy it to lblCurrentProcessID, which
+        ' chkPsUpdateShowWindow_Click reads back.
+        miCurrentProcessID = ProcessWithArgs.Id
+        ' The error stream is read while the output is, so a script that writes much to it
+        ' does not fill its pipe and wait there forever.
+        Dim tErrors As Threading.Tasks.Task(Of String) = ProcessWithArgs.StandardError.ReadToEndAsync()
+        msPowerShellResult = ProcessWithArgs.StandardOutput.ReadToEnd()
+        msPowerShellError = tErrors.Result
+      End Using
     Catch ex As Exception
       msPowerShellError = ex.Message
     End Try
@@ -387,6 +391,7 @@ Partial Public Class frmMain
       ' Waits at most one hour. After that the thread ends and the flags are cleared, even if sfc
       ' is still running.
       proc.WaitForExit(3600000) '1 hour wait
+      proc.Dispose()
       proc = Nothing
     Catch ex As Exception
       WriteToErrorLog(msModuleName, "RunSfcScanNowAndReturnResult", ex.Message, Erl)

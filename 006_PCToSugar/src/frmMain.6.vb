@@ -120,7 +120,7 @@ Partial Public Class frmMain
                         ' Add task to task scheduler
                         sCmd =
                             "SCHTASKS /Create /F /RU ""NT AUTHORITY\SYSTEM"" /SC DAILY /ST " & Format(Val(cboSfc_Hour.Text), "00") & ":" &
-                            GetRandomNumber(15, 45) & " /RL HIGHEST /TN Zaldatia\" & sTaskName & " /TR " &
+                            Format(Val(cboSfc_Minute.Text), "00") & " /RL HIGHEST /TN Zaldatia\" & sTaskName & " /TR " &
                             FormatMyCommand(gsAppPath & "\RunSfc.bat", "")
                     End If
                 End If
@@ -144,8 +144,8 @@ Partial Public Class frmMain
             Dim sContents As String = ""
             sContents &= "  echo off   " & vbNewLine
             ' The single ">" overwrites SfcResult.txt each run, so it holds only the latest scan
-            ' output.
-            sContents &= "  sfc /scannow >" & gsAppPath & "\SfcResult.txt " & vbNewLine
+            ' output. The quotes keep an app path containing spaces intact.
+            sContents &= "  sfc /scannow >""" & gsAppPath & "\SfcResult.txt"" " & vbNewLine
             sContents &= "     " & vbNewLine
             If WriteTextToFile(sContents, gsAppPath & "\RunSfc.bat") Then
                 bRet = True

@@ -243,6 +243,13 @@ Public Class MonitorTests
             f.cboSfc_Hour.Text = "05"
             Click(f, "cmdSfcSave_Click")
             Assert.Contains("/ST 05:", Task("Run_Sfc"))
+            ' from a program folder with a space, the scan's output still goes to SfcResult.txt there
+            Dim sAppPath As String = gsAppPath
+            gsAppPath = Path.Combine(msTemp, "My App")
+            Directory.CreateDirectory(gsAppPath)
+            Click(f, "cmdSfcSave_Click")
+            gsAppPath = sAppPath
+            Assert.Contains("sfc /scannow >""" & Path.Combine(msTemp, "My App") & "\SfcResult.txt""", File.ReadAllText(Path.Combine(msTemp, "My App", "RunSfc.bat")))
             ' Install: the service host (003) as MonitorTestsService.exe, told to keep PCToSugar.exe running
             Click(f, "cmdServiceInstall_Click")
             Assert.True(File.Exists(Path.Combine(gsAppPath, "MonitorTestsService.exe")))
