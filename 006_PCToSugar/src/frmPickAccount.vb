@@ -35,6 +35,8 @@ Public Class frmPickAccount
             ' Reset so a reused instance does not report an earlier pick.
             mbOK = False
             LoadList()
+            ' Without an answer from the server (a table with no columns) there is nothing to pick from.
+            If Not moAccountDataTable.Columns.Contains("id") Then Exit Try
             msID = sID
             msName = sName
             Me.ShowDialog(CallingForm)

@@ -58,6 +58,9 @@ Public Module modREST
             Using thewebclient As New System.Net.WebClient()
 
                 ' -------------------------- THE FOLLOWING SHOULD HANDLE ANY SSL ISSUES -------------------------- 
+                'only a call that accepts any certificate skips the check; an earlier call's callback is cleared
+                System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
+
                 If UseSecure = True Then
 
                     Net.ServicePointManager.SecurityProtocol = oSecurityProtocolType
@@ -210,7 +213,7 @@ Public Module modREST
 
                     Dim iColumn As Integer
 
-                    For iColumn = 1 To dt.Columns.Count - 1
+                    For iColumn = 0 To dt.Columns.Count - 1
 
                         sText = sText & dt.Rows(iRow).Item(iColumn).ToString & "^%^%"
 
@@ -250,6 +253,9 @@ Public Module modREST
             Using thewebclient As New System.Net.WebClient()
 
                 ' -------------------------- THE FOLLOWING SHOULD HANDLE ANY SSL ISSUES -------------------------- 
+                'only a call that accepts any certificate skips the check; an earlier call's callback is cleared
+                System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
+
                 If gbWebServiceSecure = True Then
 
                     Net.ServicePointManager.SecurityProtocol = goSecurityProtocolType
@@ -333,6 +339,9 @@ Public Module modREST
             Using thewebclient As New System.Net.WebClient()
 
                 ' -------------------------- THE FOLLOWING SHOULD HANDLE ANY SSL ISSUES -------------------------- 
+                'only a call that accepts any certificate skips the check; an earlier call's callback is cleared
+                System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
+
                 If UseSecure Then
 
                     Net.ServicePointManager.SecurityProtocol = oSecurityProtocolType
@@ -411,6 +420,9 @@ Public Module modREST
             Using thewebclient As New System.Net.WebClient()
 
                 ' -------------------------- THE FOLLOWING SHOULD HANDLE ANY SSL ISSUES -------------------------- 
+                'only a call that accepts any certificate skips the check; an earlier call's callback is cleared
+                System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
+
                 If gbWebServiceSecure = True Then
 
                     Net.ServicePointManager.SecurityProtocol = goSecurityProtocolType
@@ -493,6 +505,9 @@ Public Module modREST
             Using thewebclient As New System.Net.WebClient()
 
                 ' -------------------------- THE FOLLOWING SHOULD HANDLE ANY SSL ISSUES -------------------------- 
+                'only a call that accepts any certificate skips the check; an earlier call's callback is cleared
+                System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
+
                 If gbWebServiceSecure = True Then
 
                     Net.ServicePointManager.SecurityProtocol = goSecurityProtocolType

@@ -84,7 +84,7 @@ Module modSugar
             Dim sSQL As String = ""
             sSQL += " SELECT `gr_stations`.*, `gr_stations_accounts_c`.`id` AS `RelationID`, `accounts`.`id` AS `AccountID`, `accounts`.`name` AS `AccountName` "
             sSQL += " from `sugarcrm`.`gr_stations` "
-            sSQL += " LEFT JOIN `sugarcrm`.`gr_stations_accounts_c` ON (`gr_stations`.`id` = `gr_stations_accounts_c`.`gr_stations_accountsgr_stations_idb`)  "
+            sSQL += " LEFT JOIN `sugarcrm`.`gr_stations_accounts_c` ON (`gr_stations`.`id` = `gr_stations_accounts_c`.`gr_stations_accountsgr_stations_idb` AND `gr_stations_accounts_c`.`deleted` = 0)  "
             sSQL += " LEFT JOIN `sugarcrm`.`accounts` ON (`gr_stations_accounts_c`.`gr_stations_accountsaccounts_ida` = `accounts`.`id`)  "
             If GetByLocalID Then
                 sSQL += " where `gr_stations`.`station_local_id` = '" & EscapeSql(MyStructure.station_local_id) & "' "
@@ -96,7 +96,7 @@ Module modSugar
             If DT.Rows.Count > 0 Then
                 For i = 0 To DT.Rows.Count - 1
                     MyStructure.active_sessions = DT.Rows(i).Item("active_sessions").ToString
-                    MyStructure.always_on = DT.Rows(i).Item("always_on").ToString
+                    MyStructure.always_on = MakeZeroIfNull(DT.Rows(i).Item("always_on").ToString, 0)
                     MyStructure.RelationID = DT.Rows(i).Item("RelationID").ToString
                     MyStructure.AssociatedAccountID = DT.Rows(i).Item("AccountID").ToString
                     MyStructure.AssoiciatedAccountName = DT.Rows(i).Item("AccountName").ToString
@@ -106,16 +106,16 @@ Module modSugar
                     MyStructure.assigned_user_id = DT.Rows(i).Item("assigned_user_id").ToString
                     MyStructure.computer_model = DT.Rows(i).Item("computer_model").ToString
                     MyStructure.computer_name = DT.Rows(i).Item("computer_name").ToString
-                    MyStructure.config_anydesk_auto_update = DT.Rows(i).Item("config_anydesk_auto_update").ToString
+                    MyStructure.config_anydesk_auto_update = MakeZeroIfNull(DT.Rows(i).Item("config_anydesk_auto_update").ToString, 0)
                     MyStructure.config_friendly_name = DT.Rows(i).Item("config_friendly_name").ToString
                     MyStructure.config_hard_drives = DT.Rows(i).Item("config_hard_drives").ToString
                     MyStructure.config_hd_auto_clear = DT.Rows(i).Item("config_hd_auto_clear").ToString
-                    MyStructure.config_hd_find_drives_auto = DT.Rows(i).Item("config_hd_find_drives_auto").ToString
-                    MyStructure.config_ilo_read = DT.Rows(i).Item("config_ilo_read").ToString
+                    MyStructure.config_hd_find_drives_auto = MakeZeroIfNull(DT.Rows(i).Item("config_hd_find_drives_auto").ToString, 0)
+                    MyStructure.config_ilo_read = MakeZeroIfNull(DT.Rows(i).Item("config_ilo_read").ToString, 0)
                     MyStructure.config_ilo_url = DT.Rows(i).Item("config_ilo_url").ToString
                     MyStructure.config_ilo_user = DT.Rows(i).Item("config_ilo_user").ToString
                     MyStructure.config_ilo_password = DT.Rows(i).Item("config_ilo_password").ToString
-                    MyStructure.config_ilo_version = DT.Rows(i).Item("config_ilo_version").ToString
+                    MyStructure.config_ilo_version = MakeZeroIfNull(DT.Rows(i).Item("config_ilo_version").ToString, 0)
                     MyStructure.config_wu_control = MakeZeroIfNull(DT.Rows(i).Item("config_wu_control").ToString, 1)
                     MyStructure.config_wu_day = MakeZeroIfNull(DT.Rows(i).Item("config_wu_day").ToString, 7)
                     MyStructure.config_wu_time = MakeZeroIfNull(DT.Rows(i).Item("config_wu_time").ToString, 22)
@@ -135,7 +135,7 @@ Module modSugar
                     MyStructure.description = DT.Rows(i).Item("description").ToString
                     MyStructure.date_entered = DT.Rows(i).Item("date_entered").ToString
                     MyStructure.date_modified = DT.Rows(i).Item("date_modified").ToString
-                    MyStructure.deleted = DT.Rows(i).Item("deleted").ToString
+                    MyStructure.deleted = MakeZeroIfNull(DT.Rows(i).Item("deleted").ToString, 0)
                     MyStructure.description = DT.Rows(i).Item("description").ToString
                     MyStructure.external_ip = DT.Rows(i).Item("external_ip").ToString
                     MyStructure.free_memory = DT.Rows(i).Item("free_memory").ToString
@@ -159,7 +159,7 @@ Module modSugar
                     MyStructure.up_time_in_seconds = DT.Rows(i).Item("up_time_in_seconds").ToString
                     MyStructure.windows_key = DT.Rows(i).Item("windows_key").ToString
                     MyStructure.send_to_station = MakeZeroIfNull(DT.Rows(i).Item("send_to_station").ToString, "")
-                    MyStructure.sfc_run = DT.Rows(i).Item("sfc_run").ToString
+                    MyStructure.sfc_run = MakeZeroIfNull(DT.Rows(i).Item("sfc_run").ToString, 0)
                     MyStructure.sfc_hour = DT.Rows(i).Item("sfc_hour").ToString
                     MyStructure.sfc_minute = DT.Rows(i).Item("sfc_minute").ToString
                 Next
@@ -238,7 +238,7 @@ Module modSugar
                 Dim sSQL As String = ""
                 sSQL += " SELECT `id`   "
                 sSQL += " FROM `sugarcrm`.`gr_stations_accounts_c` "
-                sSQL += " WHERE (`gr_stations_accountsgr_stations_idb` = '" & EscapeSql(StationID) & "' ); "
+                sSQL += " WHERE (`gr_stations_accountsgr_stations_idb` = '" & EscapeSql(StationID) & "' AND `deleted` = 0); "
                 DT = RESTBigGet(sSQL)
                 If DT.Rows.Count > 0 Then
                     For i = 0 To DT.Rows.Count - 1

@@ -19,9 +19,7 @@ Module modXML
                 ' a file with no table throws, which is logged, and returns False.
                 If ds.Tables(0).Rows.Count > 0 Then
                     MyList.Items.Clear()
-                    ' Short loop bounds mean more than 32768 rows throws OverflowException after
-                    ' the list has already been cleared.
-                    Dim i, j As Short
+                    Dim i, j As Integer
                     For i = 0 To ds.Tables(0).Rows.Count - 1
                         If bShowReported = True Then
 

@@ -33,6 +33,7 @@ Public Class RestTests
         Assert.Equal(1, DT.Rows.Count)
         Assert.Equal(sID, DT.Rows(0).Item("id"))
         Assert.Equal(sName, DT.Rows(0).Item("AccountName"))
+        Assert.Equal(sID & "^%^%" & sName, modREST.DataTableToText(DT))
 
         ' An update that changes nothing still answers the one row it matched.
         NVC.Remove("id")

@@ -14,7 +14,7 @@ Public Class ServerJobTests
     Private ReadOnly msServer As String = "127.0.0.1:" & Environment.GetEnvironmentVariable("SUGARREST_PORT")
     Private ReadOnly msDir As String = Path.Combine(Path.GetTempPath, "ServerJobTests_" & Guid.NewGuid.ToString)
     Private ReadOnly msSaved() As String = {gsIniFileName, gsAppPath, gsTaskXmlFile, gsErrorLogFile, gsNewVersionToDownload, modREST.gsWebService}
-    Private ReadOnly mbSecure As Boolean = modREST.gbWebServiceSecure
+    Private ReadOnly moSecurity() As Object = {modREST.gbWebServiceSecure, modREST.gbWebServiceOverWriteSecurity, modREST.gbCertificateAcceptAny, modREST.goSecurityProtocolType}
 
     Public Sub New()
         Directory.CreateDirectory(msDir)
@@ -29,7 +29,8 @@ Public Class ServerJobTests
     Public Sub Dispose() Implements IDisposable.Dispose
         gsIniFileName = msSaved(0) : gsAppPath = msSaved(1) : gsTaskXmlFile = msSaved(2)
         gsErrorLogFile = msSaved(3) : gsNewVersionToDownload = msSaved(4) : modREST.gsWebService = msSaved(5)
-        modREST.gbWebServiceSecure = mbSecure
+        modREST.gbWebServiceSecure = moSecurity(0) : modREST.gbWebServiceOverWriteSecurity = moSecurity(1)
+        modREST.gbCertificateAcceptAny = moSecurity(2) : modREST.goSecurityProtocolType = moSecurity(3)
         ' rm, as Mono with MONO_IOMAP cannot delete the folder named C:\Zaldatia\Temp that the update makes in it.
         Process.Start("rm", "-rf """ & msDir & """").WaitForExit()
     End Sub
@@ -226,6 +227,13 @@ Public Class ServerJobTests
             Click(f, "cmdCheckConnectivity_Click")
             Assert.Equal(Color.LightPink, f.lblHttp.BackColor)
             modREST.gsWebService = msServer
+
+            ' Left to find the protocol, it tries https (once accepting any certificate) and ends on http;
+            ' no later connection accepts a certificate unchecked.
+            modREST.gbWebServiceOverWriteSecurity = False
+            Click(f, "cmdCheckConnectivity_Click")
+            Assert.Equal("http", f.lblHttp.Text)
+            Assert.Null(Net.ServicePointManager.ServerCertificateValidationCallback)
 
             ' A newer version on the server leads to the download step (line 70), which fails there at the
             ' drive-letter path C:\Zaldatia\Temp\..., before any request is sent.
