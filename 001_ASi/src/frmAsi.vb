@@ -207,13 +207,14 @@ Public Class frmAsi
 
                 Dim requestHTML As Byte() = client.DownloadData(msExternalIpSiteUrl)
                 Dim utf As New Text.UTF8Encoding
-                ' The page is always decoded as UTF-8. If the download fails,
-                ' msExternalIpReturnString keeps what an earlier fetch left.
+                ' The page is always decoded as UTF-8. If the download fails, the Catch empties
+                ' msExternalIpReturnString, so no page from an earlier fetch is read again.
                 msExternalIpReturnString = utf.GetString(requestHTML)
             End Using
 
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "LoadSiteContents", ex.Message, Erl)
+            msExternalIpReturnString = ""
         End Try
     End Sub
 

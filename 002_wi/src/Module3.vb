@@ -26,7 +26,7 @@ Module modErrorHandling
     Public Function WriteToErrorLog(ByVal sModulemName As String, ByVal sRoutine As String, ByVal sText As String, Optional ByVal ERL As Long = 0) As Boolean
 
         Dim sStatus As String
-        Dim sFile As System.IO.StreamWriter
+        Dim sFile As System.IO.StreamWriter = Nothing
 
         Try
             sStatus = ""
@@ -62,6 +62,11 @@ Module modErrorHandling
 
         Catch ex As Exception
 
+            ' Closes a file left open by a failed write; an error there is not raised either.
+            Try
+                If sFile IsNot Nothing Then sFile.Close()
+            Catch
+            End Try
             WriteToErrorLog = False
 
         End Try

@@ -13,7 +13,7 @@ Public Class Service1
     ''' <summary>
     ''' WithEvents moves the Exited handler to each new Process assigned in StartMyProcess.
     ''' </summary>
-    Private WithEvents moMyProcess As New Process
+    Private WithEvents moMyProcess As Process
     Private mbOkToClose As Boolean = False
     Private mbProcessClosed As Boolean = False
     Private oTimer As System.Threading.Timer
@@ -85,16 +85,19 @@ Public Class Service1
 
         Try
             ' OnStop sets this flag so that ticks arriving after a stop do not start the program
-            ' again.
-            If mbOkToClose Then
-                Return
-            End If
+            ' again; it takes the same lock, so a stop cannot fall between this check and a restart.
+            SyncLock Me
+                If mbOkToClose Then
+                    Return
+                End If
 
-            ' Restarting is decided by polling HasExited, not by the mbProcessClosed flag.
-            If moMyProcess.HasExited Then ' Process Closed
-                modErrorHandling.WriteToProgramLog("Restarting Process")
-                StartMyProcess()
-            End If
+                ' Restarting is decided by polling HasExited, not by the mbProcessClosed flag. No
+                ' process yet means the start failed, so it is tried again.
+                If moMyProcess Is Nothing OrElse moMyProcess.HasExited Then ' Process Closed
+                    modErrorHandling.WriteToProgramLog("Restarting Process")
+                    StartMyProcess()
+                End If
+            End SyncLock
 
         Catch Excep As Exception
             Call WriteToErrorLog(msModuleName, "Timer1_Tick", Excep.Message, Erl())
@@ -217,10 +220,12 @@ Public Class Service1
         Try
             Call WriteToProgramLog("OnStop")
 
-            mbOkToClose = True
-            mbProcessClosed = True
-            ' Errors from Kill are ignored so the stop still completes.
-            moMyProcess.Kill()
+            SyncLock Me
+                mbOkToClose = True
+                mbProcessClosed = True
+                ' Errors from Kill are ignored so the stop still completes.
+                moMyProcess.Kill()
+            End SyncLock
         Catch Excep As Exception
 
         End Try

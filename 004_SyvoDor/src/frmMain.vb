@@ -91,7 +91,10 @@ Public Class frmMain
             Wait(2)
             Timer1.Enabled = True
         Catch ex As Exception
-            Debug.Print(ex.Message)
+            WriteToErrorLog(msModuleName, "OpenToolStripButton_Click", ex.Message, Erl)
+            ' No button yet (the page may still be rendering): the countdown runs anyway, and the
+            ' failed read at its end starts the retry.
+            Timer1.Enabled = True
         End Try
     End Sub
 
@@ -129,8 +132,9 @@ Public Class frmMain
             If miSeconds <= 0 Then
                 Timer1.Enabled = False
                 SaveToolStripButton_Click(Nothing, Nothing)
+                ' A retry started by a failed save has enabled Timer1 again and keeps the form open.
                 ' Closing leads to End in FormClosing, which stops the process at once.
-                Me.Close()
+                If Not Timer1.Enabled Then Me.Close()
             End If
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "Timer1_Tick", ex.Message, Erl)

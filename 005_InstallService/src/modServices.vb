@@ -28,6 +28,7 @@ Module modServices
 
         ServiceControl = False
 
+        Dim s As System.ServiceProcess.ServiceController = Nothing
         Try
 
             ' The service executable is expected in the application folder, named after the
@@ -37,7 +38,6 @@ Module modServices
 
             ' Create the timespan value of 30 seconds.
             Dim timeout As TimeSpan = TimeSpan.FromSeconds(30)
-            Dim s As System.ServiceProcess.ServiceController
             s = New System.ServiceProcess.ServiceController(ServiceName)
 
             ' An empty machine name leaves the controller on the local computer.
@@ -145,6 +145,8 @@ Module modServices
 
         Finally
 
+            If s IsNot Nothing Then s.Dispose()
+
         End Try
 
     End Function
@@ -156,7 +158,7 @@ Module modServices
     ''' </summary>
     Public Function RunMyProcessAndReturnText(ByVal sProcToRun As String, sArgument As String, ByRef sTextReturned As String, Optional ByVal TimeOutInSeconds As Long = 5, Optional ByVal bUseShell As Boolean = False) As Boolean
 
-        Dim ps As Process
+        Dim ps As Process = Nothing
 
         Dim pi As New ProcessStartInfo
 
@@ -183,6 +185,7 @@ Module modServices
             sTextReturned = ps.StandardOutput.ReadToEnd
             ps.WaitForExit(CInt(TimeOutInSeconds))
 
+            ps.Dispose()
             ps = Nothing
 
             RunMyProcessAndReturnText = True
@@ -197,6 +200,7 @@ Module modServices
 
         Finally
 
+            If ps IsNot Nothing Then ps.Dispose()
 
         End Try
 
@@ -276,6 +280,7 @@ Module modServices
 
         RunMyProcess = Nothing
 
+        Dim p As Process = Nothing
         Try
             If AsBatchFile Then
                 Dim spath As String
@@ -289,7 +294,6 @@ Module modServices
             Else
 
                 Dim i As ProcessStartInfo = New ProcessStartInfo()
-                Dim p As Process
                 i.UseShellExecute = True
                 i.FileName = sProgram
                 i.Arguments = sParameters
@@ -301,8 +305,12 @@ Module modServices
 
                 p = Process.Start(i)
 
-                'NOTE: have to set the priority after the start
-                p.PriorityClass = ProcessPriorityClass.BelowNormal
+                'NOTE: have to set the priority after the start; a program that has already exited takes
+                ' none, and its wait and exit code still follow.
+                Try
+                    p.PriorityClass = ProcessPriorityClass.BelowNormal
+                Catch ex As Exception
+                End Try
                 If bWait Then
                     If iTimeOut = 0 Then
                         p.WaitForExit()
@@ -318,9 +326,14 @@ Module modServices
 
         Catch ex As Exception
 
-            Debug.Print(ex.Message)
+            WriteToErrorLog(msModuleName, "RunMyProcess" & vbCrLf &
+                            "FileName: " & sProgram & vbCrLf &
+                            "Arguments: " & sParameters, ex.Message, Erl())
 
         Finally
+
+            ' Releases the handle only; a program still running is left to run.
+            If p IsNot Nothing Then p.Dispose()
 
         End Try
 

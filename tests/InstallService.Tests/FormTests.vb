@@ -84,6 +84,15 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub RunMyProcessWaitsAndReturnsTheExitCode()
+        ' A short program now and then exits before its priority is set; the runs are repeated so that
+        ' this happens.
+        For n As Integer = 1 To 500
+            Assert.Equal("1", CStr(RunMyProcess("/bin/false", "", True, False, "", 10, True)))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub UnknownCommandLineWordIsIgnored()
         ' The test host's own arguments (--port ...) are the unknown words: Load runs none of the
         ' actions (INSTALL would copy InstallUtil.blank to TestSvc.exe) and closes the form.

@@ -49,6 +49,28 @@ Public Class ServiceTests
     End Sub
 
     <Fact>
+    Public Sub RetriesTheExeWhenTheFirstStartFails()
+        Dim sScript As String = Path.Combine(Path.GetTempPath(), "myservice_child_" & Guid.NewGuid.ToString("N") & ".sh")
+        File.WriteAllText(msIni, "[Settings]" & vbCrLf & "ExeToLoad=" & sScript & vbCrLf & "Priority=Normal" & vbCrLf)
+        Dim oService As New Service1
+        CallService(oService, "OnStart", New Object() {New String() {}})
+        Try
+            ' The exe appears only after the failed first start; a later tick starts it.
+            File.WriteAllText(sScript, "#!/bin/sh" & vbLf & "sleep 60" & vbLf)
+            Process.Start("chmod", "+x " & sScript).WaitForExit()
+            Dim oWatch As Stopwatch = Stopwatch.StartNew
+            Do While ChildProcess(oService) Is Nothing AndAlso oWatch.Elapsed.TotalSeconds < 12
+                Threading.Thread.Sleep(200)
+            Loop
+            Assert.False(ChildProcess(oService).HasExited)
+        Finally
+            CallService(oService, "OnStop")
+        End Try
+        Assert.True(ChildProcess(oService).WaitForExit(5000))
+        File.Delete(sScript)
+    End Sub
+
+    <Fact>
     Public Sub MissingPriorityIsWrittenBackAsIdle()
         File.WriteAllText(msIni, "[Settings]" & vbCrLf & "ExeToLoad=" & vbCrLf)
         Dim oService As New Service1

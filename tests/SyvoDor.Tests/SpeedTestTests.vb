@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports Xunit
 
 ' One class: the forms are never created concurrently.
@@ -42,7 +43,13 @@ Module RetryChild
         For i As Integer = 2 To 3
             Console.WriteLine("attempt " & i)
             Console.Out.Flush()
-            f.SaveToolStripButton.PerformClick()
+            If i = 2 Then
+                ' The countdown's last tick reads the results; the failed read starts this attempt.
+                GetType(SyvoDor.frmMain).GetField("miSeconds", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, 1)
+                GetType(SyvoDor.frmMain).GetMethod("Timer1_Tick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, EventArgs.Empty})
+            Else
+                f.SaveToolStripButton.PerformClick()
+            End If
         Next
         Console.WriteLine("not ended")
     End Sub
