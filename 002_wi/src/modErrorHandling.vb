@@ -23,7 +23,7 @@ Module modErrorHandling
     ''' Never raises; any failure, such as an unwritable path, returns False instead. ERL defaults
     ''' to 0 when no line number is passed.
     ''' </summary>
-    Public Function WriteToErrorLog(ByVal sModulemName As String, ByVal sRoutine As String, ByVal sText As String, Optional ByVal ERL As Long = 0) As Boolean
+    Public Function WriteToErrorLog(ByVal sModuleName As String, ByVal sRoutine As String, ByVal sText As String, Optional ByVal ERL As Long = 0) As Boolean
 
         Dim sStatus As String
         Dim sFile As System.IO.StreamWriter = Nothing
@@ -33,7 +33,7 @@ Module modErrorHandling
 
             ' HH gives a 24-hour clock, so 3 PM is logged as 15.
             sStatus = sStatus & "Date/Time: " & Format(Now, "yyyy-MM-dd HH:mm:ss") & vbCrLf
-            sStatus = sStatus & "Module Name: " & sModulemName & vbCrLf
+            sStatus = sStatus & "Module Name: " & sModuleName & vbCrLf
             sStatus = sStatus & "Routine: " & sRoutine & vbCrLf
             sStatus = sStatus & "Line Number: " & CStr(ERL) & vbCrLf
             sStatus = sStatus & "Message: " & sText & vbCrLf
