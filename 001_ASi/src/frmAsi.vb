@@ -165,12 +165,12 @@ Public Class frmAsi
                 msExternalIpSiteUrl = "http://www.spyber.com/"
             End If
 
-            Dim tLoadSiteContents2 As Threading.Thread = New Threading.Thread(AddressOf LoadSiteContents2)
-            tLoadSiteContents2.Start()
+            Dim tLoadSiteContents As Threading.Thread = New Threading.Thread(AddressOf LoadSiteContents)
+            tLoadSiteContents.Start()
 
             ' Keeps the form responsive until the download thread ends. The page text is read only
             ' after that.
-            While tLoadSiteContents2.IsAlive
+            While tLoadSiteContents.IsAlive
                 My.Application.DoEvents()
             End While
 
@@ -195,7 +195,7 @@ Public Class frmAsi
         End Try
     End Sub
 
-    Public Sub LoadSiteContents2()
+    Public Sub LoadSiteContents()
         Dim sReturnString As String = ""
 
         Try
