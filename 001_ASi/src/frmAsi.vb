@@ -43,7 +43,7 @@ Public Class frmAsi
         End Try
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmAsi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
 
             Me.Text = My.Application.Info.AssemblyName & ", v." & My.Application.Info.Version.ToString
@@ -61,7 +61,7 @@ Public Class frmAsi
             End If
 
         Catch ex As Exception
-            WriteToErrorLog(Me.Name, "Form1_Load", ex.Message, Erl)
+            WriteToErrorLog(Me.Name, "frmAsi_Load", ex.Message, Erl)
         End Try
     End Sub
 
