@@ -135,7 +135,7 @@ Public Class frmAsi
             End Using
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "LoadList", ex.Message, Erl)
+            WriteToErrorLog(msModuleName, "LoadActiveSessionList", ex.Message, Erl)
         Finally
             oTerminalServicesManager = Nothing
             ' This runs even after an error, so the XML holds whatever rows were added before it.
@@ -186,7 +186,7 @@ Public Class frmAsi
             SetStatus("Finished Getting External IP")
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "TimerExternalIP_Tick", ex.Message, Erl)
+            WriteToErrorLog(msModuleName, "cmdFetchExternalIP_Click", ex.Message, Erl)
         Finally
             lblExternalIpFetching.Visible = False
             WriteIniValue("ThisComputer", "lblISP", lblISP.Text)
@@ -275,7 +275,7 @@ Public Class frmAsi
             bRetval = True
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "ExtractFromSpyder", ex.Message, Erl)
+            WriteToErrorLog(msModuleName, "ExtractFromFirstChoice", ex.Message, Erl)
         End Try
         Return bRetval
     End Function
