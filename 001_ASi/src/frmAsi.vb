@@ -225,7 +225,7 @@ Public Class frmAsi
             If cboExternalIpSearcher.Text = "Opt.1" Then
                 bRetval = ExtractFromFirstChoice(sText)
             Else
-                bRetval = ExtractFromSpyder(sText)
+                bRetval = ExtractFromSpyber(sText)
             End If
 
 
@@ -280,7 +280,7 @@ Public Class frmAsi
         Return bRetval
     End Function
 
-    Private Function ExtractFromSpyder(ByVal sHold As String) As Boolean
+    Private Function ExtractFromSpyber(ByVal sHold As String) As Boolean
         Dim bRetval As Boolean = False
         Dim lLoc As Integer
         Dim lLoc2 As Integer
@@ -307,7 +307,7 @@ Public Class frmAsi
             bRetval = True
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "ExtractFromSpyder", ex.Message, Erl)
+            WriteToErrorLog(msModuleName, "ExtractFromSpyber", ex.Message, Erl)
         End Try
         Return bRetval
     End Function
