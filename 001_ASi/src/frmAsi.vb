@@ -157,7 +157,6 @@ Public Class frmAsi
 
             lblExternalIpFetching.Visible = True
             SetStatus("Getting External IP info...", Color.Yellow)
-            Dim sHold As String = ""
 
             If cboExternalIpSearcher.Text = "Opt.1" Then
                 msExternalIpSiteUrl = "https://ipapi.co/"
@@ -196,7 +195,6 @@ Public Class frmAsi
     End Sub
 
     Public Sub LoadSiteContents()
-        Dim sReturnString As String = ""
 
         Try
             Using client As New Net.WebClient
@@ -206,10 +204,9 @@ Public Class frmAsi
                 Net.ServicePointManager.SecurityProtocol = Net.SecurityProtocolType.SystemDefault
 
                 Dim requestHTML As Byte() = client.DownloadData(msExternalIpSiteUrl)
-                Dim utf As New Text.UTF8Encoding
                 ' The page is always decoded as UTF-8. If the download fails, the Catch empties
                 ' msExternalIpReturnString, so no page from an earlier fetch is read again.
-                msExternalIpReturnString = utf.GetString(requestHTML)
+                msExternalIpReturnString = System.Text.Encoding.UTF8.GetString(requestHTML)
             End Using
 
         Catch ex As Exception
