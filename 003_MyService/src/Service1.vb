@@ -100,7 +100,7 @@ Public Class Service1
             End SyncLock
 
         Catch Excep As Exception
-            Call WriteToErrorLog(msModuleName, "Timer1_Tick", Excep.Message, Erl())
+            Call WriteToErrorLog(msModuleName, "OnTimedEvent", Excep.Message, Erl())
         End Try
 
     End Sub
