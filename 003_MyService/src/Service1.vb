@@ -113,11 +113,9 @@ Public Class Service1
         Try
             Call WriteToProgramLog("On Start")
 
-            Dim start As New System.Threading.TimerCallback(AddressOf OnTimedEvent)
-
             ' First tick comes 5000 ms after start, then every 5000 ms on a thread-pool thread, so
             ' a closed program is restarted within about 5 seconds.
-            Me.oTimer = New System.Threading.Timer(start, Nothing, 5000, 5000)
+            Me.oTimer = New System.Threading.Timer(AddressOf OnTimedEvent, Nothing, 5000, 5000)
 
             ' The Information entries are rewritten on every start, so edits to them are
             ' overwritten.
