@@ -62,7 +62,7 @@ Public Class frmPickAccount
                 lstSearch_DoubleClick(Nothing, Nothing)
             End If
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "AAAAAAAAAAA", ex.Message, Erl)
+            WriteToErrorLog(msModuleName, "txtSearch_KeyDown", ex.Message, Erl)
         End Try
     End Sub
 
@@ -83,7 +83,7 @@ Public Class frmPickAccount
                 Me.Close()
             End If
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "lstSearchEmployee_DoubleClick", ex.Message, Erl)
+            WriteToErrorLog(msModuleName, "lstSearch_DoubleClick", ex.Message, Erl)
         End Try
     End Sub
 
@@ -94,7 +94,7 @@ Public Class frmPickAccount
             ElseIf e.KeyCode = Keys.Escape Then
             End If
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "lstSearchEmployee_KeyDown", ex.Message, Erl)
+            WriteToErrorLog(msModuleName, "lstSearch_KeyDown", ex.Message, Erl)
         End Try
     End Sub
 

@@ -90,7 +90,7 @@ Public Module modREST
 
         Catch ex As Exception
 
-            modErrorHandling.WriteToErrorLog("modREST", "RESTCheck", ex.Message, 0)
+            modErrorHandling.WriteToErrorLog("modREST", "RESTCheck2", ex.Message, 0)
 
         End Try
 
@@ -183,7 +183,7 @@ Public Module modREST
 
         Catch ex As Exception
 
-            modErrorHandling.WriteToErrorLog(msModuleName, "SqlStatementForMyModule", ex.Message, Erl)
+            modErrorHandling.WriteToErrorLog(msModuleName, "ModuleFileName", ex.Message, Erl)
 
         End Try
 
@@ -292,7 +292,7 @@ Public Module modREST
 
         Catch ex As Exception
 
-            modErrorHandling.WriteToErrorLog("modREST", "RESTGet", ex.Message, 0)
+            modErrorHandling.WriteToErrorLog("modREST", "RESTBigGet", ex.Message, 0)
 
         End Try
 
@@ -484,7 +484,7 @@ Public Module modREST
 
         Catch ex As Exception
 
-            modErrorHandling.WriteToErrorLog("modREST", "RESTPost", ex.Message & ", Last Key: " & sLastKey, 0)
+            modErrorHandling.WriteToErrorLog("modREST", "RESTInsert", ex.Message & ", Last Key: " & sLastKey, 0)
 
         End Try
 
@@ -560,7 +560,7 @@ Public Module modREST
 
         Catch ex As Exception
 
-            modErrorHandling.WriteToErrorLog("modREST", "RESTPost", ex.Message & vbNewLine & "Row: " & iRow, 0)
+            modErrorHandling.WriteToErrorLog("modREST", "RESTUpdate", ex.Message & vbNewLine & "Row: " & iRow, 0)
 
         End Try
 
@@ -712,7 +712,7 @@ Public Module modREST
 
         Catch ex As Exception
 
-            modErrorHandling.WriteToErrorLog(msModuleName, "LoadWebServiceSettings", ex.Message, Erl)
+            modErrorHandling.WriteToErrorLog(msModuleName, "SaveWebServiceSettings", ex.Message, Erl)
 
         End Try
 

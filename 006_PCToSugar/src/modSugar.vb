@@ -200,7 +200,7 @@ Module modSugar
                 Return True
             End If
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "ReadStation", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "ReadAssociatedAccount", ex.Message, Erl())
         Finally
             DT.Dispose()
             DT = Nothing
@@ -249,7 +249,7 @@ Module modSugar
             End If
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "GetRelationID", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "GetStationToAccountRelationID", ex.Message, Erl())
         End Try
     End Function
 
@@ -435,7 +435,7 @@ Module modSugar
             End If
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "InsertNewStation", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "UpdateStation", ex.Message, Erl())
         End Try
     End Function
 
@@ -490,7 +490,7 @@ Module modSugar
             UpdateStationField = True
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "InsertNewStation", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "UpdateStationField", ex.Message, Erl())
         End Try
     End Function
 
@@ -550,7 +550,7 @@ Module modSugar
 
             End If
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "ThereIsNewVersion", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "ThereIsNewVersion_old1", ex.Message, Erl())
         Finally
             DT.Dispose()
             DT = Nothing

@@ -376,7 +376,7 @@ Module modWindowsUpdate
             End Select
 
         Catch ex As Exception
-            modErrorHandling.WriteToErrorLog(msModuleName, "ServiceStartTypeName", ex.Message, Erl)
+            modErrorHandling.WriteToErrorLog(msModuleName, "AutoUpdateName", ex.Message, Erl)
 
         End Try
 

@@ -169,7 +169,7 @@ Module modXML
             'Write to File and Cleanup
             ds.WriteXml(XmlFile) ' IgnoreSchema
         Catch ex As Exception
-            modErrorHandling.WriteToErrorLog(msModuleName, "ListViewToXML", ex.Message, Erl)
+            modErrorHandling.WriteToErrorLog(msModuleName, "ListViewsToXML", ex.Message, Erl)
             bSuccess = False
 
         Finally

@@ -94,7 +94,7 @@ Public Class ServerJobTests
             Assert.Equal("", f.lblStationIDOnServer.Text)
             Assert.Equal("", f.lblRelationIdOnServer.Text)
             Assert.False(File.Exists(gsIniFileName))
-            Assert.Contains("Routine: RESTPost", File.ReadAllText(gsErrorLogFile))
+            Assert.Contains("Routine: RESTInsert", File.ReadAllText(gsErrorLogFile))
         End Using
     End Sub
 
