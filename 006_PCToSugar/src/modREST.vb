@@ -300,9 +300,7 @@ Public Module modREST
 
     End Function
 
-    Public Function ValidateRemoteCertificate(ByVal sender As Object, ByVal certificate As Object, ByVal chain As Object, ByVal sslPolicyErrors As Object,
-                Optional ByVal Object1 As Object = Nothing, Optional ByVal Object2 As Object = Nothing, Optional ByVal Object3 As Object = Nothing,
-                Optional ByVal Object4 As Object = Nothing, Optional ByVal Object5 As Object = Nothing, Optional ByVal Object6 As Object = Nothing) As Boolean
+    Public Function ValidateRemoteCertificate(ByVal sender As Object, ByVal certificate As X509Certificate, ByVal chain As X509Chain, ByVal sslPolicyErrors As SslPolicyErrors) As Boolean
 
         Return True
 
