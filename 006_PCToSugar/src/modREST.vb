@@ -209,8 +209,6 @@ Public Module modREST
                 For iRow = 0 To (dt.Rows.Count - 1)
 
                     'column values
-                    sText = sText
-
                     Dim iColumn As Integer
 
                     For iColumn = 0 To dt.Columns.Count - 1
@@ -601,7 +599,6 @@ Public Module modREST
                     Else
 
                         'column values
-                        Dim dtRow As DataRow = TextToDataTable.NewRow()
                         TextToDataTable.Rows.Add(oColumnValues)
 
                     End If

@@ -464,8 +464,7 @@ Module modSugar
                 End If
             Else
                 Dim sReturn As String = RESTUpdate(RelationTableName, ReturnIDOfRelation, NVC, "ID")
-                Dim d As Double = MakeZeroIfNull(sReturn, "")
-                If d = 1 Then
+                If MakeZeroIfNull(sReturn, "") = 1 Then
                     InsertOrUpdateSugarRelation = True
                 End If
             End If

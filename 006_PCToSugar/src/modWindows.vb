@@ -79,8 +79,7 @@ Module modWindows
                 Dim lastBoot As DateTime = ManagementDateTimeConverter.ToDateTime(objItem.Properties("LastBootUpTime").Value.ToString)
                 ' This gives whole seconds between boot and now; a machine booted two hours ago
                 ' gives 7200.
-                Dim TimeNow As Long = DateDiff(DateInterval.Second, lastBoot, Now)
-                lSecondsSinceBoot = TimeNow
+                lSecondsSinceBoot = DateDiff(DateInterval.Second, lastBoot, Now)
             Next
 
         Catch ex As Exception
@@ -354,7 +353,6 @@ Module modWindows
 
         Try
             Dim oShell = CreateObject("WScript.Shell")
-            oShell = CreateObject("WScript.Shell")
             Dim sDesktopFolder = oShell.SpecialFolders("Desktop")
             Dim oLink = oShell.CreateShortcut(sDesktopFolder & "\" & sNameOfSortcut & ".lnk")
             oLink.TargetPath = oShell.ExpandEnvironmentStrings(sFullPathOfEXE)
