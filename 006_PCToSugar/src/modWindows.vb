@@ -455,10 +455,10 @@ Module modWindows
             ' FileShare.ReadWrite allows reading a file that another process still has open for
             ' writing.
             Dim fs As New FileStream(sFilePath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-            Dim [oR] As New StreamReader(fs)
+            Dim oReader As New StreamReader(fs)
             Dim readText As String
 
-            readText = [oR].ReadToEnd()
+            readText = oReader.ReadToEnd()
             ' Embedded NUL characters are dropped so the text can be used as an ordinary string.
             readText = readText.Replace(vbNullChar, "")
             ' A lone CR (sfc's progress lines) becomes CR LF; a CR LF already there stays one line break.
@@ -466,7 +466,7 @@ Module modWindows
             oReadText = readText
 
             'Close all streams and file readers so user can delete zip file.
-            [oR].Close()
+            oReader.Close()
             fs.Close()
             bSuccessfullyRead = True
         Catch ex As Exception
