@@ -90,7 +90,7 @@ Public Module modREST
 
         Catch ex As Exception
 
-            modErrorHandling.WriteToErrorLog("modREST", "RESTCheck", ex.Message, 0)
+            modErrorHandling.WriteToErrorLog("modREST", "RESTCheck2", ex.Message, 0)
 
         End Try
 
@@ -183,7 +183,7 @@ Public Module modREST
 
         Catch ex As Exception
 
-            modErrorHandling.WriteToErrorLog(msModuleName, "SqlStatementForMyModule", ex.Message, Erl)
+            modErrorHandling.WriteToErrorLog(msModuleName, "ModuleFileName", ex.Message, Erl)
 
         End Try
 
@@ -209,8 +209,6 @@ Public Module modREST
                 For iRow = 0 To (dt.Rows.Count - 1)
 
                     'column values
-                    sText = sText
-
                     Dim iColumn As Integer
 
                     For iColumn = 0 To dt.Columns.Count - 1
@@ -292,7 +290,7 @@ Public Module modREST
 
         Catch ex As Exception
 
-            modErrorHandling.WriteToErrorLog("modREST", "RESTGet", ex.Message, 0)
+            modErrorHandling.WriteToErrorLog("modREST", "RESTBigGet", ex.Message, 0)
 
         End Try
 
@@ -300,9 +298,7 @@ Public Module modREST
 
     End Function
 
-    Public Function ValidateRemoteCertificate(ByVal sender As Object, ByVal certificate As Object, ByVal chain As Object, ByVal sslPolicyErrors As Object,
-                Optional ByVal Object1 As Object = Nothing, Optional ByVal Object2 As Object = Nothing, Optional ByVal Object3 As Object = Nothing,
-                Optional ByVal Object4 As Object = Nothing, Optional ByVal Object5 As Object = Nothing, Optional ByVal Object6 As Object = Nothing) As Boolean
+    Public Function ValidateRemoteCertificate(ByVal sender As Object, ByVal certificate As X509Certificate, ByVal chain As X509Chain, ByVal sslPolicyErrors As SslPolicyErrors) As Boolean
 
         Return True
 
@@ -484,7 +480,7 @@ Public Module modREST
 
         Catch ex As Exception
 
-            modErrorHandling.WriteToErrorLog("modREST", "RESTPost", ex.Message & ", Last Key: " & sLastKey, 0)
+            modErrorHandling.WriteToErrorLog("modREST", "RESTInsert", ex.Message & ", Last Key: " & sLastKey, 0)
 
         End Try
 
@@ -560,7 +556,7 @@ Public Module modREST
 
         Catch ex As Exception
 
-            modErrorHandling.WriteToErrorLog("modREST", "RESTPost", ex.Message & vbNewLine & "Row: " & iRow, 0)
+            modErrorHandling.WriteToErrorLog("modREST", "RESTUpdate", ex.Message & vbNewLine & "Row: " & iRow, 0)
 
         End Try
 
@@ -603,7 +599,6 @@ Public Module modREST
                     Else
 
                         'column values
-                        Dim dtRow As DataRow = TextToDataTable.NewRow()
                         TextToDataTable.Rows.Add(oColumnValues)
 
                     End If
@@ -712,7 +707,7 @@ Public Module modREST
 
         Catch ex As Exception
 
-            modErrorHandling.WriteToErrorLog(msModuleName, "LoadWebServiceSettings", ex.Message, Erl)
+            modErrorHandling.WriteToErrorLog(msModuleName, "SaveWebServiceSettings", ex.Message, Erl)
 
         End Try
 

@@ -79,8 +79,7 @@ Module modWindows
                 Dim lastBoot As DateTime = ManagementDateTimeConverter.ToDateTime(objItem.Properties("LastBootUpTime").Value.ToString)
                 ' This gives whole seconds between boot and now; a machine booted two hours ago
                 ' gives 7200.
-                Dim TimeNow As Long = DateDiff(DateInterval.Second, lastBoot, Now)
-                lSecondsSinceBoot = TimeNow
+                lSecondsSinceBoot = DateDiff(DateInterval.Second, lastBoot, Now)
             Next
 
         Catch ex As Exception
@@ -354,7 +353,6 @@ Module modWindows
 
         Try
             Dim oShell = CreateObject("WScript.Shell")
-            oShell = CreateObject("WScript.Shell")
             Dim sDesktopFolder = oShell.SpecialFolders("Desktop")
             Dim oLink = oShell.CreateShortcut(sDesktopFolder & "\" & sNameOfSortcut & ".lnk")
             oLink.TargetPath = oShell.ExpandEnvironmentStrings(sFullPathOfEXE)
@@ -457,10 +455,10 @@ Module modWindows
             ' FileShare.ReadWrite allows reading a file that another process still has open for
             ' writing.
             Dim fs As New FileStream(sFilePath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-            Dim [oR] As New StreamReader(fs)
+            Dim oReader As New StreamReader(fs)
             Dim readText As String
 
-            readText = [oR].ReadToEnd()
+            readText = oReader.ReadToEnd()
             ' Embedded NUL characters are dropped so the text can be used as an ordinary string.
             readText = readText.Replace(vbNullChar, "")
             ' A lone CR (sfc's progress lines) becomes CR LF; a CR LF already there stays one line break.
@@ -468,7 +466,7 @@ Module modWindows
             oReadText = readText
 
             'Close all streams and file readers so user can delete zip file.
-            [oR].Close()
+            oReader.Close()
             fs.Close()
             bSuccessfullyRead = True
         Catch ex As Exception
