@@ -127,7 +127,7 @@ Partial Public Class frmMain
             cmdSaveServiceControl_Click(Nothing, Nothing)
             cmdSaveILO_Click(Nothing, Nothing)
         Catch ex As Exception
-            WriteToErrorLog(Name, "FixServiceUsernameAndPassword", ex.Message, Erl)
+            WriteToErrorLog(Name, "FixILOReadServiceUsernameAndPassword", ex.Message, Erl)
         End Try
     End Sub
 
@@ -349,7 +349,7 @@ Partial Public Class frmMain
 
             XMLToListView(lstActiveSessions, My.Application.Info.DirectoryPath & "\ActiveSessions.xml", True)
         Catch ex As Exception
-            WriteToErrorLog(Name, "LoadAnyDeskAndOther", ex.Message, Erl)
+            WriteToErrorLog(Name, "LoadAnyDeskAndSessions", ex.Message, Erl)
         End Try
     End Sub
 

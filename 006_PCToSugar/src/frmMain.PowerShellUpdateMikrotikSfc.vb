@@ -212,7 +212,7 @@ Partial Public Class frmMain
       If iNewCurrentPid > 0 Then
       End If
     Catch ex As Exception
-      WriteToErrorLog(msModuleName, "chkPsUpdateShowWindow_Click", ex.Message, Erl)
+      WriteToErrorLog(msModuleName, "TimerShowPowerShellUpdateWindow_Tick", ex.Message, Erl)
     End Try
   End Sub
 
@@ -243,7 +243,7 @@ Partial Public Class frmMain
       WriteIni(gsIniFileName, "PsWindowsUpdate", "dpWindowsUpdateTime", dpWindowsUpdateTime.Value.TimeOfDay.ToString)
       SetStatus("Ps Windows Update Settings Saved", Nothing)
     Catch ex As Exception
-      WriteToErrorLog(msModuleName, "cmdPsWindowsUpdateSave_Click", ex.Message, Erl)
+      WriteToErrorLog(msModuleName, "SavePsWindowsUpdate", ex.Message, Erl)
     End Try
   End Sub
   Private Sub cmdPsWindowsUpdateSave_Click(sender As Object, e As EventArgs) Handles cmdPsWindowsUpdateSave.Click
@@ -279,7 +279,7 @@ Partial Public Class frmMain
         Next
       End If
     Catch ex As Exception
-      WriteToErrorLog(msModuleName, "cmdMikrotik_Find_Click", ex.Message, Erl)
+      WriteToErrorLog(msModuleName, "Mikrotik_ConnectionInfo", ex.Message, Erl)
     End Try
     Return bReturnValue
   End Function
@@ -308,7 +308,7 @@ Partial Public Class frmMain
       WriteToProgramLog("Manually refreshing Mikrotik", False, LogDestination.Program_Log)
       UpdateMyStuff(StuffToUpdate.Mikrotik)
     Catch ex As Exception
-      WriteToErrorLog(Me.Name, "cmdRefreshHardDrives_Click", ex.Message, Erl)
+      WriteToErrorLog(Me.Name, "cmdMikrotik_ReadNow_Click", ex.Message, Erl)
     End Try
   End Sub
 
@@ -318,7 +318,7 @@ Partial Public Class frmMain
       Me.txtMikrotik_User.Text = CStr(ReadIni(gsIniFileName, "Mikrotik", "User", ""))
       Me.txtMikrotik_Password.Text = DecryptString(CStr(ReadIni(gsIniFileName, "Mikrotik", "Password", "")))
     Catch ex As Exception
-      WriteToErrorLog(Me.Name, "cmdMikrotik_Save_Click", ex.Message, Erl)
+      WriteToErrorLog(Me.Name, "LoadMikrotikSettings", ex.Message, Erl)
     End Try
   End Sub
 

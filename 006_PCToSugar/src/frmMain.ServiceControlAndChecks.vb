@@ -65,7 +65,7 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
-            WriteToErrorLog(Me.Name, "ColorMyDrivesList", ex.Message, Erl())
+            WriteToErrorLog(Me.Name, "ColorMyProcessesList", ex.Message, Erl())
         End Try
     End Sub
 
@@ -92,7 +92,7 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "ColorMyDrivesList", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "ColorMyServicesList", ex.Message, Erl())
         End Try
     End Sub
 
@@ -210,7 +210,7 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "cmdServiceStop_Click", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "cmdServiceRestart_Click", ex.Message, Erl())
             SetStatus("Something went wrong", Nothing)
         Finally
             ' Finally also runs after the Catch, so the status text always ends as "Finished",
