@@ -166,7 +166,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub chkOtherStuffILO_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkILORead.CheckedChanged
+    Private Sub chkILORead_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkILORead.CheckedChanged
         GroupBoxILO.Enabled = chkILORead.Checked
     End Sub
 

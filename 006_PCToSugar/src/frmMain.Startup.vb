@@ -10,10 +10,10 @@ Partial Public Class frmMain
     ''' Each case runs the matching external reader first and then loads the results it left behind.
     ''' Any exception is logged and the status text stays at its "Updating" value.
     ''' </summary>
-    Private Sub UpdateMyStuff(WhatToUpdfate As StuffToUpdate)
+    Private Sub UpdateMyStuff(WhatToUpdate As StuffToUpdate)
 
         Try
-            Select Case WhatToUpdfate
+            Select Case WhatToUpdate
                 Case StuffToUpdate.AnyDeskAndSessions
                     ' Here the reader runs before the status is set, unlike the other cases.
                     ' Path.Combine: the program finds its own DLLs beside it only from a path in the system's separator.
