@@ -39,15 +39,15 @@ Partial Public Class frmMain
             Dim iErrorCount As Integer = 0
 
             For lLoop As Integer = 0 To (lstProcesses.Items.Count - 1)
-                Dim dCurrentInUse As Double
-                Dim dCurrentTotalAvaliable As Double
+                Dim dShouldBe As Double
+                Dim dInstances As Double
 
-                dCurrentInUse = MakeZeroIfNull(lstProcesses.Items(lLoop).SubItems(3).Text, "")
-                dCurrentTotalAvaliable = MakeZeroIfNull(lstProcesses.Items(lLoop).SubItems(2).Text, "")
+                dShouldBe = MakeZeroIfNull(lstProcesses.Items(lLoop).SubItems(3).Text, "")
+                dInstances = MakeZeroIfNull(lstProcesses.Items(lLoop).SubItems(2).Text, "")
 
                 ' A row turns pink only when column 3 is strictly greater than column 2. For
                 ' example, 120 against 100 is flagged, and 100 against 100 is not.
-                If dCurrentTotalAvaliable < dCurrentInUse Then
+                If dInstances < dShouldBe Then
                     iErrorCount += 1
                     lstProcesses.Items(lLoop).BackColor = System.Drawing.Color.LightPink
                 Else
@@ -101,15 +101,15 @@ Partial Public Class frmMain
             Dim iErrorCount As Integer = 0
 
             For lLoop As Integer = 0 To (lstHardDrives.Items.Count - 1)
-                Dim dCurrentInUse As Double
-                Dim dCurrentTotalAvaliable As Double
+                Dim dMinimumSize As Double
+                Dim dFreeSpace As Double
 
-                dCurrentInUse = MakeZeroIfNull(lstHardDrives.Items(lLoop).SubItems(5).Text, "")
-                dCurrentTotalAvaliable = MakeZeroIfNull(lstHardDrives.Items(lLoop).SubItems(4).Text, "")
+                dMinimumSize = MakeZeroIfNull(lstHardDrives.Items(lLoop).SubItems(5).Text, "")
+                dFreeSpace = MakeZeroIfNull(lstHardDrives.Items(lLoop).SubItems(4).Text, "")
 
                 ' Same rule as the process list, using columns 5 and 4: a row is flagged only when
                 ' column 5 is larger.
-                If dCurrentTotalAvaliable < dCurrentInUse Then
+                If dFreeSpace < dMinimumSize Then
                     iErrorCount += 1
                     lstHardDrives.Items(lLoop).BackColor = System.Drawing.Color.LightPink
                 Else
