@@ -314,9 +314,9 @@ Partial Public Class frmMain
 
   Private Sub LoadMikrotikSettings()
     Try
-      Me.txtMikrotik_IP.Text = CStr(ReadIni(gsIniFileName, "Mikrotik", "IP", ""))
-      Me.txtMikrotik_User.Text = CStr(ReadIni(gsIniFileName, "Mikrotik", "User", ""))
-      Me.txtMikrotik_Password.Text = DecryptString(CStr(ReadIni(gsIniFileName, "Mikrotik", "Password", "")))
+      Me.txtMikrotik_IP.Text = ReadIni(gsIniFileName, "Mikrotik", "IP", "")
+      Me.txtMikrotik_User.Text = ReadIni(gsIniFileName, "Mikrotik", "User", "")
+      Me.txtMikrotik_Password.Text = DecryptString(ReadIni(gsIniFileName, "Mikrotik", "Password", ""))
     Catch ex As Exception
       WriteToErrorLog(Me.Name, "LoadMikrotikSettings", ex.Message, Erl)
     End Try
@@ -324,14 +324,14 @@ Partial Public Class frmMain
 
   Private Sub LoadMikrotikValues()
     Try
-      Me.lblAllowRequestDNS.Text = CStr(ReadIniValue("Mikrotik", "lblAllowRequestDNS", ""))
-      Me.lblCloud.Text = CStr(ReadIniValue("Mikrotik", "lblCloud", ""))
-      Me.lblMikrotik_ExternalIP.Text = CStr(ReadIniValue("Mikrotik", "lblExternalIP", ""))
-      Me.lblFirmware.Text = CStr(ReadIniValue("Mikrotik", "lblFirmware", ""))
-      Me.lblIpServices.Text = CStr(ReadIniValue("Mikrotik", "lblIpServices", ""))
-      Me.lblMikrotik_model.Text = CStr(ReadIniValue("Mikrotik", "lblRouterInfo", ""))
-      Me.lblSerialNumber.Text = CStr(ReadIniValue("Mikrotik", "lblSerialNumber", ""))
-      Me.lblMikrotik_LastRead.Text = CStr(ReadIniValue("Mikrotik", "Mikrotik_LastRead", ""))
+      Me.lblAllowRequestDNS.Text = ReadIniValue("Mikrotik", "lblAllowRequestDNS", "")
+      Me.lblCloud.Text = ReadIniValue("Mikrotik", "lblCloud", "")
+      Me.lblMikrotik_ExternalIP.Text = ReadIniValue("Mikrotik", "lblExternalIP", "")
+      Me.lblFirmware.Text = ReadIniValue("Mikrotik", "lblFirmware", "")
+      Me.lblIpServices.Text = ReadIniValue("Mikrotik", "lblIpServices", "")
+      Me.lblMikrotik_model.Text = ReadIniValue("Mikrotik", "lblRouterInfo", "")
+      Me.lblSerialNumber.Text = ReadIniValue("Mikrotik", "lblSerialNumber", "")
+      Me.lblMikrotik_LastRead.Text = ReadIniValue("Mikrotik", "Mikrotik_LastRead", "")
     Catch ex As Exception
       WriteToErrorLog(msModuleName, "LoadMikrotikValues", ex.Message, Erl)
     End Try
@@ -426,7 +426,7 @@ Partial Public Class frmMain
     Catch ex As Exception
       WriteToErrorLog(msModuleName, "cmdSfcScanNow_Click", ex.Message, Erl)
     Finally
-      lblSfcProcessID.Text = CStr(0)
+      lblSfcProcessID.Text = "0"
       cmdSfcKill.Enabled = False
       ' Runs in Finally so the result file is shown even when starting the scan threw. It also
       ' replaces the start text, so only the finish line is appended after it.
@@ -470,7 +470,7 @@ Partial Public Class frmMain
         cmdSfcKill.Enabled = True
       Else
         PictureBoxSfcWait.Visible = False
-        lblSfcProcessID.Text = CStr(0)
+        lblSfcProcessID.Text = "0"
         cmdSfcKill.Enabled = False
       End If
       DisplaySfcTimer()

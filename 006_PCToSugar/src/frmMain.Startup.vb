@@ -305,7 +305,7 @@ Partial Public Class frmMain
         Catch ex As Exception
             WriteToErrorLog(Name, "RunFirstSetup", ex.Message, Erl)
         Finally
-            Dim f As Form = Me : MouseGo(f)
+            MouseGo(Me)
             ' The first-time form is disposed even when registration failed and it was never
             ' shown.
             frmFirstTimeRunning.Dispose()
