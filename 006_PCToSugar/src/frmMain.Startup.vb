@@ -318,9 +318,8 @@ Partial Public Class frmMain
             WriteToProgramLog("Reading Configuration from SugarMON", False, LogDestination.Program_Log)
             ' The INI flag makes this import run only once. It is written only after every field
             ' is read, so a failure partway through means the import is retried on the next call.
-            Dim gbDoneReadFromSugarMon As Boolean = False
-            gbDoneReadFromSugarMon = ReadIni(gsIniFileName, "Configuration", "ReadInfoFromSugarMON", False)
-            If gbDoneReadFromSugarMon Then
+            Dim bDoneReadFromSugarMon As Boolean = ReadIni(gsIniFileName, "Configuration", "ReadInfoFromSugarMON", False)
+            If bDoneReadFromSugarMon Then
                 Exit Sub
             End If
 
