@@ -25,24 +25,24 @@ Partial Public Class frmMain
     ' 12 - SFC Scan
 
     Private Sub TimerTasks_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles TimerTasks.Tick
-        ' A SubItems(1) value that does not convert to a Date throws here, and the catch ends the
+        ' A Date_Time_To_Run_At value that does not convert to a Date throws here, and the catch ends the
         ' whole tick, so later items wait for the next tick.
         Try
             ' Run tasks as scheduled
             If lstTasks.Items.Count > 0 Then
                 For Each lvi As ListViewItem In lstTasks.Items
                     ' Check if the task was already run
-                    Dim bAlreadyRan As Boolean = MakeZeroIfNull(lvi.SubItems(9).Text, "")
+                    Dim bAlreadyRan As Boolean = MakeZeroIfNull(lvi.SubItems(ListCol_Tasks.Task_Ran).Text, "")
                     ' Check if it is time to run the task (If the current time has passed the task's scheduled time)
-                    Dim dtNextRun As Date = lvi.SubItems(1).Text
+                    Dim dtNextRun As Date = lvi.SubItems(ListCol_Tasks.Date_Time_To_Run_At).Text
                     ' A task runs only once its scheduled time has passed and its already-ran flag
-                    ' in SubItems(9) is not set.
+                    ' in Task_Ran is not set.
                     If dtNextRun < Now() And bAlreadyRan = False Then
                         ' Disable the timer
                         TimerTasks.Enabled = False
                         ' Run the task
                         If RunTaskNow(lvi) = True Then
-                            lvi.SubItems(9).Text = 1
+                            lvi.SubItems(ListCol_Tasks.Task_Ran).Text = 1
                             ' Save the time tracking for Task Scheduler
                             SaveTaskList()
                         End If
