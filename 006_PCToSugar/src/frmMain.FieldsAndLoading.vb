@@ -12,10 +12,6 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     Dim msModuleName As String = "frmMain"
-    ''' <summary>
-    ''' The delay counts timer ticks, not seconds. It starts at 10 and keeps falling below zero
-    ''' after the update timer has been enabled.
-    ''' </summary>
     Dim mbStationIsRegisteredOnServer As Boolean = False
     Dim mbShowedConfigurationPage As Boolean = False
     Dim miWindowsVersion As Integer = 0
@@ -63,6 +59,10 @@ Partial Public Class frmMain
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The delay counts timer ticks, not seconds. It starts at 10 and keeps falling below zero
+    ''' after the update timer has been enabled.
+    ''' </summary>
     Dim miWindowsUpdateTimerDelay As Integer = 10
     Dim mbWindowsUpdateTimerEnabled As Boolean = False
     Dim mbWindowsNeedsToReboot As Boolean = False

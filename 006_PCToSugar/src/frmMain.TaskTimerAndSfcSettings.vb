@@ -58,7 +58,7 @@ Partial Public Class frmMain
 
 #End Region
 
-#Region "System Tray"
+#Region "Task List Menu"
 
     Private Sub ReportToServerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _
         ReportToServerToolStripMenuItem.Click
