@@ -143,7 +143,7 @@ Public Class MonitorTests
             Assert.Equal(SystemColors.Window, f.lstProcesses.Items(0).BackColor)
             Assert.Equal("Processes", f.TabControl1.TabPages(2).Text)
 
-            f.txtServicesMonitor.Text = "no_such_service_h010"
+            f.txtServicesMonitor.Text = "no_such_service"
             f.cboServicesMonitorInterval.SelectedIndex = 6
             Click(f, "cmdSaveServices_Click")
             Assert.Equal("6", Key("ServicesMonitor", "cboServicesMonitorInterval"))
@@ -159,11 +159,11 @@ Public Class MonitorTests
     <Fact>
     Public Sub AMonitoredProcessThatIsNotRunningIsFlagged()
         Using f As New frmMain
-            f.txtProcesses.Text = "NoSuchProcessH010"
+            f.txtProcesses.Text = "NoSuchProcess"
             Click(f, "cmdSaveProcesses_Click")
             Click(f, "cmdRefreshProcesses_Click")
             Dim lvi As ListViewItem = f.lstProcesses.Items(0)
-            Assert.Equal({"NoSuchProcessH010", "False", "0"}, {lvi.Text, lvi.SubItems(1).Text, lvi.SubItems(2).Text})
+            Assert.Equal({"NoSuchProcess", "False", "0"}, {lvi.Text, lvi.SubItems(1).Text, lvi.SubItems(2).Text})
             Assert.Equal(Color.LightPink, lvi.BackColor)
             Assert.Equal("Processes (1)", f.TabControl1.TabPages(2).Text)
         End Using
@@ -232,7 +232,7 @@ Public Class MonitorTests
         Using f As New frmMain
             Click(f, "cmdLoad_Click")
             f.txtFriendlyName.Text = "MonitorTests PC"
-            f.txtProcesses.Text = "NoSuchProcessH010"
+            f.txtProcesses.Text = "NoSuchProcess"
             f.rbServiceAsUser.Checked = True
             f.txtServiceUserName.Text = "svcuser"
             f.txtServicePassword.Text = "pw"
@@ -274,7 +274,7 @@ Public Class MonitorTests
             Click(f, "cmdRefreshEverything_Click")
             Assert.Equal(Environment.MachineName, f.lblComputerName.Text)
             Assert.NotEmpty(f.lstHardDrives.Items)
-            Assert.Equal("NoSuchProcessH010", f.lstProcesses.Items(0).Text)
+            Assert.Equal("NoSuchProcess", f.lstProcesses.Items(0).Text)
             Assert.Equal("4321", f.lstActiveSessions.Items(0).Text)
             Assert.NotEqual("N/A", f.lbliLoLastRead.Text)
             Assert.Contains("router.test", f.lblFirmware.Text)
