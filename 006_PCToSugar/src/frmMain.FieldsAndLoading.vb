@@ -174,7 +174,7 @@ Partial Public Class frmMain
     Dim msPowerShellResult As String = ""
     Dim msPowerShellError As String = ""
     Dim msPowerShellScript As String = ""
-    Dim mbPowerShellShowWindow As Boolean = False
+    Dim mbPowerShellNoWindow As Boolean = False
     Dim mbPowerShellWindowsIsRunning As Boolean = False
     Dim miCurrentProcessID As Integer = -1
     Dim miPowerShellWindowsUpdateSeconds As Integer = 5

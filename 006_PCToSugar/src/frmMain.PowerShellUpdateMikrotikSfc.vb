@@ -29,7 +29,7 @@ Partial Public Class frmMain
       msPowerShellScript = sScriptStringOrFile
       ' The flag is True when the box is unchecked, and it goes straight to CreateNoWindow, so
       ' only a checked box lets PowerShell open a window.
-      mbPowerShellShowWindow = chkPsUpdateShowWindow.Checked = False
+      mbPowerShellNoWindow = chkPsUpdateShowWindow.Checked = False
 
       Dim trd As New Threading.Thread(AddressOf RunAndReturn)
       trd.Start()
@@ -71,7 +71,7 @@ Partial Public Class frmMain
         ProcessWithArgs.StartInfo.RedirectStandardOutput = True
         ProcessWithArgs.StartInfo.RedirectStandardError = True
         ProcessWithArgs.StartInfo.UseShellExecute = False
-        ProcessWithArgs.StartInfo.CreateNoWindow = mbPowerShellShowWindow
+        ProcessWithArgs.StartInfo.CreateNoWindow = mbPowerShellNoWindow
         ProcessWithArgs.StartInfo.WindowStyle = ProcessWindowStyle.Minimized
         ProcessWithArgs.Start()
         ' The id is kept so the timer can copy it to lblCurrentProcessID, which
