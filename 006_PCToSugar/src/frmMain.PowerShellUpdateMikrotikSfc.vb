@@ -29,7 +29,7 @@ Partial Public Class frmMain
       msPowerShellScript = sScriptStringOrFile
       ' The flag is True when the box is unchecked, and it goes straight to CreateNoWindow, so
       ' only a checked box lets PowerShell open a window.
-      mbPowerShellShowWindow = chkPsUpdateShowWindow.Checked = False
+      mbPowerShellNoWindow = chkPsUpdateShowWindow.Checked = False
 
       Dim trd As New Threading.Thread(AddressOf RunAndReturn)
       trd.Start()
@@ -71,7 +71,7 @@ Partial Public Class frmMain
         ProcessWithArgs.StartInfo.RedirectStandardOutput = True
         ProcessWithArgs.StartInfo.RedirectStandardError = True
         ProcessWithArgs.StartInfo.UseShellExecute = False
-        ProcessWithArgs.StartInfo.CreateNoWindow = mbPowerShellShowWindow
+        ProcessWithArgs.StartInfo.CreateNoWindow = mbPowerShellNoWindow
         ProcessWithArgs.StartInfo.WindowStyle = ProcessWindowStyle.Minimized
         ProcessWithArgs.Start()
         ' The id is kept so the timer can copy it to lblCurrentProcessID, which
@@ -212,7 +212,7 @@ Partial Public Class frmMain
       If iNewCurrentPid > 0 Then
       End If
     Catch ex As Exception
-      WriteToErrorLog(msModuleName, "chkPsUpdateShowWindow_Click", ex.Message, Erl)
+      WriteToErrorLog(msModuleName, "TimerShowPowerShellUpdateWindow_Tick", ex.Message, Erl)
     End Try
   End Sub
 
@@ -243,7 +243,7 @@ Partial Public Class frmMain
       WriteIni(gsIniFileName, "PsWindowsUpdate", "dpWindowsUpdateTime", dpWindowsUpdateTime.Value.TimeOfDay.ToString)
       SetStatus("Ps Windows Update Settings Saved", Nothing)
     Catch ex As Exception
-      WriteToErrorLog(msModuleName, "cmdPsWindowsUpdateSave_Click", ex.Message, Erl)
+      WriteToErrorLog(msModuleName, "SavePsWindowsUpdate", ex.Message, Erl)
     End Try
   End Sub
   Private Sub cmdPsWindowsUpdateSave_Click(sender As Object, e As EventArgs) Handles cmdPsWindowsUpdateSave.Click
@@ -279,7 +279,7 @@ Partial Public Class frmMain
         Next
       End If
     Catch ex As Exception
-      WriteToErrorLog(msModuleName, "cmdMikrotik_Find_Click", ex.Message, Erl)
+      WriteToErrorLog(msModuleName, "Mikrotik_ConnectionInfo", ex.Message, Erl)
     End Try
     Return bReturnValue
   End Function
@@ -308,30 +308,30 @@ Partial Public Class frmMain
       WriteToProgramLog("Manually refreshing Mikrotik", False, LogDestination.Program_Log)
       UpdateMyStuff(StuffToUpdate.Mikrotik)
     Catch ex As Exception
-      WriteToErrorLog(Me.Name, "cmdRefreshHardDrives_Click", ex.Message, Erl)
+      WriteToErrorLog(Me.Name, "cmdMikrotik_ReadNow_Click", ex.Message, Erl)
     End Try
   End Sub
 
   Private Sub LoadMikrotikSettings()
     Try
-      Me.txtMikrotik_IP.Text = CStr(ReadIni(gsIniFileName, "Mikrotik", "IP", ""))
-      Me.txtMikrotik_User.Text = CStr(ReadIni(gsIniFileName, "Mikrotik", "User", ""))
-      Me.txtMikrotik_Password.Text = DecryptString(CStr(ReadIni(gsIniFileName, "Mikrotik", "Password", "")))
+      Me.txtMikrotik_IP.Text = ReadIni(gsIniFileName, "Mikrotik", "IP", "")
+      Me.txtMikrotik_User.Text = ReadIni(gsIniFileName, "Mikrotik", "User", "")
+      Me.txtMikrotik_Password.Text = DecryptString(ReadIni(gsIniFileName, "Mikrotik", "Password", ""))
     Catch ex As Exception
-      WriteToErrorLog(Me.Name, "cmdMikrotik_Save_Click", ex.Message, Erl)
+      WriteToErrorLog(Me.Name, "LoadMikrotikSettings", ex.Message, Erl)
     End Try
   End Sub
 
   Private Sub LoadMikrotikValues()
     Try
-      Me.lblAllowRequestDNS.Text = CStr(ReadIniValue("Mikrotik", "lblAllowRequestDNS", ""))
-      Me.lblCloud.Text = CStr(ReadIniValue("Mikrotik", "lblCloud", ""))
-      Me.lblMikrotik_ExternalIP.Text = CStr(ReadIniValue("Mikrotik", "lblExternalIP", ""))
-      Me.lblFirmware.Text = CStr(ReadIniValue("Mikrotik", "lblFirmware", ""))
-      Me.lblIpServices.Text = CStr(ReadIniValue("Mikrotik", "lblIpServices", ""))
-      Me.lblMikrotik_model.Text = CStr(ReadIniValue("Mikrotik", "lblRouterInfo", ""))
-      Me.lblSerialNumber.Text = CStr(ReadIniValue("Mikrotik", "lblSerialNumber", ""))
-      Me.lblMikrotik_LastRead.Text = CStr(ReadIniValue("Mikrotik", "Mikrotik_LastRead", ""))
+      Me.lblAllowRequestDNS.Text = ReadIniValue("Mikrotik", "lblAllowRequestDNS", "")
+      Me.lblCloud.Text = ReadIniValue("Mikrotik", "lblCloud", "")
+      Me.lblMikrotik_ExternalIP.Text = ReadIniValue("Mikrotik", "lblExternalIP", "")
+      Me.lblFirmware.Text = ReadIniValue("Mikrotik", "lblFirmware", "")
+      Me.lblIpServices.Text = ReadIniValue("Mikrotik", "lblIpServices", "")
+      Me.lblMikrotik_model.Text = ReadIniValue("Mikrotik", "lblRouterInfo", "")
+      Me.lblSerialNumber.Text = ReadIniValue("Mikrotik", "lblSerialNumber", "")
+      Me.lblMikrotik_LastRead.Text = ReadIniValue("Mikrotik", "Mikrotik_LastRead", "")
     Catch ex As Exception
       WriteToErrorLog(msModuleName, "LoadMikrotikValues", ex.Message, Erl)
     End Try
@@ -426,7 +426,7 @@ Partial Public Class frmMain
     Catch ex As Exception
       WriteToErrorLog(msModuleName, "cmdSfcScanNow_Click", ex.Message, Erl)
     Finally
-      lblSfcProcessID.Text = CStr(0)
+      lblSfcProcessID.Text = "0"
       cmdSfcKill.Enabled = False
       ' Runs in Finally so the result file is shown even when starting the scan threw. It also
       ' replaces the start text, so only the finish line is appended after it.
@@ -470,7 +470,7 @@ Partial Public Class frmMain
         cmdSfcKill.Enabled = True
       Else
         PictureBoxSfcWait.Visible = False
-        lblSfcProcessID.Text = CStr(0)
+        lblSfcProcessID.Text = "0"
         cmdSfcKill.Enabled = False
       End If
       DisplaySfcTimer()

@@ -39,15 +39,15 @@ Partial Public Class frmMain
             Dim iErrorCount As Integer = 0
 
             For lLoop As Integer = 0 To (lstProcesses.Items.Count - 1)
-                Dim dCurrentInUse As Double
-                Dim dCurrentTotalAvaliable As Double
+                Dim dShouldBe As Double
+                Dim dInstances As Double
 
-                dCurrentInUse = MakeZeroIfNull(lstProcesses.Items(lLoop).SubItems(3).Text, "")
-                dCurrentTotalAvaliable = MakeZeroIfNull(lstProcesses.Items(lLoop).SubItems(2).Text, "")
+                dShouldBe = MakeZeroIfNull(lstProcesses.Items(lLoop).SubItems(3).Text, "")
+                dInstances = MakeZeroIfNull(lstProcesses.Items(lLoop).SubItems(2).Text, "")
 
                 ' A row turns pink only when column 3 is strictly greater than column 2. For
                 ' example, 120 against 100 is flagged, and 100 against 100 is not.
-                If dCurrentTotalAvaliable < dCurrentInUse Then
+                If dInstances < dShouldBe Then
                     iErrorCount += 1
                     lstProcesses.Items(lLoop).BackColor = System.Drawing.Color.LightPink
                 Else
@@ -65,7 +65,7 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
-            WriteToErrorLog(Me.Name, "ColorMyDrivesList", ex.Message, Erl())
+            WriteToErrorLog(Me.Name, "ColorMyProcessesList", ex.Message, Erl())
         End Try
     End Sub
 
@@ -92,7 +92,7 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "ColorMyDrivesList", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "ColorMyServicesList", ex.Message, Erl())
         End Try
     End Sub
 
@@ -101,15 +101,15 @@ Partial Public Class frmMain
             Dim iErrorCount As Integer = 0
 
             For lLoop As Integer = 0 To (lstHardDrives.Items.Count - 1)
-                Dim dCurrentInUse As Double
-                Dim dCurrentTotalAvaliable As Double
+                Dim dMinimumSize As Double
+                Dim dFreeSpace As Double
 
-                dCurrentInUse = MakeZeroIfNull(lstHardDrives.Items(lLoop).SubItems(5).Text, "")
-                dCurrentTotalAvaliable = MakeZeroIfNull(lstHardDrives.Items(lLoop).SubItems(4).Text, "")
+                dMinimumSize = MakeZeroIfNull(lstHardDrives.Items(lLoop).SubItems(5).Text, "")
+                dFreeSpace = MakeZeroIfNull(lstHardDrives.Items(lLoop).SubItems(4).Text, "")
 
                 ' Same rule as the process list, using columns 5 and 4: a row is flagged only when
                 ' column 5 is larger.
-                If dCurrentTotalAvaliable < dCurrentInUse Then
+                If dFreeSpace < dMinimumSize Then
                     iErrorCount += 1
                     lstHardDrives.Items(lLoop).BackColor = System.Drawing.Color.LightPink
                 Else
@@ -166,7 +166,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub chkOtherStuffILO_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkILORead.CheckedChanged
+    Private Sub chkILORead_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkILORead.CheckedChanged
         GroupBoxILO.Enabled = chkILORead.Checked
     End Sub
 
@@ -210,7 +210,7 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "cmdServiceStop_Click", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "cmdServiceRestart_Click", ex.Message, Erl())
             SetStatus("Something went wrong", Nothing)
         Finally
             ' Finally also runs after the Catch, so the status text always ends as "Finished",

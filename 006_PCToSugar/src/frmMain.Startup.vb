@@ -10,10 +10,10 @@ Partial Public Class frmMain
     ''' Each case runs the matching external reader first and then loads the results it left behind.
     ''' Any exception is logged and the status text stays at its "Updating" value.
     ''' </summary>
-    Private Sub UpdateMyStuff(WhatToUpdfate As StuffToUpdate)
+    Private Sub UpdateMyStuff(WhatToUpdate As StuffToUpdate)
 
         Try
-            Select Case WhatToUpdfate
+            Select Case WhatToUpdate
                 Case StuffToUpdate.AnyDeskAndSessions
                     ' Here the reader runs before the status is set, unlike the other cases.
                     ' Path.Combine: the program finds its own DLLs beside it only from a path in the system's separator.
@@ -305,7 +305,7 @@ Partial Public Class frmMain
         Catch ex As Exception
             WriteToErrorLog(Name, "RunFirstSetup", ex.Message, Erl)
         Finally
-            Dim f As Form = Me : MouseGo(f)
+            MouseGo(Me)
             ' The first-time form is disposed even when registration failed and it was never
             ' shown.
             frmFirstTimeRunning.Dispose()
@@ -318,9 +318,8 @@ Partial Public Class frmMain
             WriteToProgramLog("Reading Configuration from SugarMON", False, LogDestination.Program_Log)
             ' The INI flag makes this import run only once. It is written only after every field
             ' is read, so a failure partway through means the import is retried on the next call.
-            Dim gbDoneReadFromSugarMon As Boolean = False
-            gbDoneReadFromSugarMon = ReadIni(gsIniFileName, "Configuration", "ReadInfoFromSugarMON", False)
-            If gbDoneReadFromSugarMon Then
+            Dim bDoneReadFromSugarMon As Boolean = ReadIni(gsIniFileName, "Configuration", "ReadInfoFromSugarMON", False)
+            If bDoneReadFromSugarMon Then
                 Exit Sub
             End If
 

@@ -12,10 +12,6 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     Dim msModuleName As String = "frmMain"
-    ''' <summary>
-    ''' The delay counts timer ticks, not seconds. It starts at 10 and keeps falling below zero
-    ''' after the update timer has been enabled.
-    ''' </summary>
     Dim mbStationIsRegisteredOnServer As Boolean = False
     Dim mbShowedConfigurationPage As Boolean = False
     Dim miWindowsVersion As Integer = 0
@@ -63,6 +59,10 @@ Partial Public Class frmMain
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The delay counts timer ticks, not seconds. It starts at 10 and keeps falling below zero
+    ''' after the update timer has been enabled.
+    ''' </summary>
     Dim miWindowsUpdateTimerDelay As Integer = 10
     Dim mbWindowsUpdateTimerEnabled As Boolean = False
     Dim mbWindowsNeedsToReboot As Boolean = False
@@ -127,7 +127,7 @@ Partial Public Class frmMain
             cmdSaveServiceControl_Click(Nothing, Nothing)
             cmdSaveILO_Click(Nothing, Nothing)
         Catch ex As Exception
-            WriteToErrorLog(Name, "FixServiceUsernameAndPassword", ex.Message, Erl)
+            WriteToErrorLog(Name, "FixILOReadServiceUsernameAndPassword", ex.Message, Erl)
         End Try
     End Sub
 
@@ -174,7 +174,7 @@ Partial Public Class frmMain
     Dim msPowerShellResult As String = ""
     Dim msPowerShellError As String = ""
     Dim msPowerShellScript As String = ""
-    Dim mbPowerShellShowWindow As Boolean = False
+    Dim mbPowerShellNoWindow As Boolean = False
     Dim mbPowerShellWindowsIsRunning As Boolean = False
     Dim miCurrentProcessID As Integer = -1
     Dim miPowerShellWindowsUpdateSeconds As Integer = 5
@@ -349,7 +349,7 @@ Partial Public Class frmMain
 
             XMLToListView(lstActiveSessions, My.Application.Info.DirectoryPath & "\ActiveSessions.xml", True)
         Catch ex As Exception
-            WriteToErrorLog(Name, "LoadAnyDeskAndOther", ex.Message, Erl)
+            WriteToErrorLog(Name, "LoadAnyDeskAndSessions", ex.Message, Erl)
         End Try
     End Sub
 
