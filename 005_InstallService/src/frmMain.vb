@@ -158,7 +158,7 @@ Public Class frmMain
             End If
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "cmdLoad_Click", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "ValidateInputs", ex.Message, Erl())
         End Try
     End Sub
 
@@ -293,7 +293,7 @@ Public Class frmMain
             WriteIni("Settings", "Password", EncryptString(Me.txtPassword.Text), sPathOfMyServiceINI)
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "cmdLoad_Click", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "cmdSave_Click", ex.Message, Erl())
         End Try
     End Sub
 

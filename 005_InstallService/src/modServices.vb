@@ -232,7 +232,7 @@ Module modServices
             End Select
         Catch ex As Exception
             Debug.Print(ex.Message)
-            WriteToErrorLog(msModuleName, "ServiceName", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "ReturnServiceName", ex.Message, Erl())
         End Try
 
     End Function
