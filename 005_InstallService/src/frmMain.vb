@@ -171,7 +171,7 @@ Public Class frmMain
 
             ' This text is kept only for states other than Stopped and Running, such as pending
             ' states.
-            Me.lblServiceStatus.Text = ReturnServiceName(scEvbeVioServ.Status)
+            Me.lblServiceStatus.Text = ReturnServiceStatusName(scEvbeVioServ.Status)
 
             Select Case scEvbeVioServ.Status
                 Case ServiceControllerStatus.Stopped

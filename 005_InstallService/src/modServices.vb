@@ -208,31 +208,31 @@ Module modServices
     End Function
 
 
-    Public Function ReturnServiceName(ByVal iState As ServiceProcess.ServiceControllerStatus) As String
-        ReturnServiceName = ""
+    Public Function ReturnServiceStatusName(ByVal iState As ServiceProcess.ServiceControllerStatus) As String
+        ReturnServiceStatusName = ""
 
         Try
             Select Case iState
                 Case ServiceProcess.ServiceControllerStatus.ContinuePending
-                    ReturnServiceName = "Continue Pending"
+                    ReturnServiceStatusName = "Continue Pending"
                 Case ServiceProcess.ServiceControllerStatus.Paused
-                    ReturnServiceName = "Paused"
+                    ReturnServiceStatusName = "Paused"
                 Case ServiceProcess.ServiceControllerStatus.PausePending
-                    ReturnServiceName = "Pause Pending"
+                    ReturnServiceStatusName = "Pause Pending"
                 Case ServiceProcess.ServiceControllerStatus.Running
-                    ReturnServiceName = "Running"
+                    ReturnServiceStatusName = "Running"
                 Case ServiceProcess.ServiceControllerStatus.StartPending
-                    ReturnServiceName = "Start Pending"
+                    ReturnServiceStatusName = "Start Pending"
                 Case ServiceProcess.ServiceControllerStatus.Stopped
-                    ReturnServiceName = "Stopped"
+                    ReturnServiceStatusName = "Stopped"
                 Case ServiceProcess.ServiceControllerStatus.StopPending
-                    ReturnServiceName = "Stop Pending"
+                    ReturnServiceStatusName = "Stop Pending"
                 Case Else
-                    ReturnServiceName = "Error"
+                    ReturnServiceStatusName = "Error"
             End Select
         Catch ex As Exception
             Debug.Print(ex.Message)
-            WriteToErrorLog(msModuleName, "ReturnServiceName", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "ReturnServiceStatusName", ex.Message, Erl())
         End Try
 
     End Function
