@@ -117,8 +117,8 @@ Public Class frmMain
 
             ' Only the exact text "Yes" checks the box; a missing key or any other value leaves it
             ' unchecked.
-            Dim bLogOnAsUser As String = ReadIni("Settings", "LogOnAsUser", "No", sPathOfMyServiceINI)
-            Me.chkLogOnAsUser.Checked = (bLogOnAsUser = "Yes")
+            Dim sLogOnAsUser As String = ReadIni("Settings", "LogOnAsUser", "No", sPathOfMyServiceINI)
+            Me.chkLogOnAsUser.Checked = (sLogOnAsUser = "Yes")
             Me.txtUserName.Text = ReadIni("Settings", "User", "", sPathOfMyServiceINI)
             ' The password is stored encrypted by cmdSave_Click and must be read back with the
             ' matching DecryptString.
@@ -284,9 +284,8 @@ Public Class frmMain
             WriteIni("Settings", "ExeToLoad", Me.txtEXEToLoad.Text, sPathOfMyServiceINI)
 
             ' Writes exactly "Yes" or "No", the values cmdLoad_Click tests for.
-            Dim bLogOnAsUser As String = "Yes"
             Dim sLogOnAsUser As String = "No"
-            If Me.chkLogOnAsUser.Checked Then sLogOnAsUser = bLogOnAsUser
+            If Me.chkLogOnAsUser.Checked Then sLogOnAsUser = "Yes"
             WriteIni("Settings", "LogOnAsUser", sLogOnAsUser, sPathOfMyServiceINI)
             WriteIni("Settings", "User", Me.txtUserName.Text, sPathOfMyServiceINI)
             ' The password is saved encrypted, even when Log On As User is unchecked.
