@@ -59,11 +59,10 @@ Public Class frmMain
             Catch ex As Exception
                 WriteToErrorLog(msModuleName, "frmMain_Load", ex.Message, Erl())
             End Try
-            Dim Color As System.Drawing.Color
 
             If File.Exists(msSourceFile) Then
-                ' Color is left at its default value, so SetStatus falls back to ButtonFace.
-                Call Me.SetStatus("All good", Color)
+                ' No colour is given, so SetStatus falls back to ButtonFace.
+                Call Me.SetStatus("All good")
             Else
                 Call Me.SetStatus("Missing source File.", Drawing.Color.LightPink)
             End If
@@ -201,7 +200,7 @@ Public Class frmMain
         Try
             Me.Cursor = Cursors.WaitCursor
 
-            Dim bResults As Boolean = ServiceControl(Me.txtName.Text, ServiceFunction_enum.Stop_e, Me, "", "", "", "", "")
+            Call ServiceControl(Me.txtName.Text, ServiceFunction_enum.Stop_e, Me, "", "", "", "", "")
 
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "cmdStop_Click", ex.Message, Erl())
@@ -214,7 +213,7 @@ Public Class frmMain
         Try
             Me.Cursor = Cursors.WaitCursor
 
-            Dim bResults As Boolean = ServiceControl(Me.txtName.Text, ServiceFunction_enum.Start_e, Me, "", "", "", "", "")
+            Call ServiceControl(Me.txtName.Text, ServiceFunction_enum.Start_e, Me, "", "", "", "", "")
 
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "cmdStart_Click", ex.Message, Erl())
@@ -227,7 +226,6 @@ Public Class frmMain
 #Region "Install and UnInstall"
     Private Sub cmdInstall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdInstall.Click
         Try
-            Dim bResults As Boolean
             Dim sUserName As String = ""
             Dim sPassword As String = ""
 
@@ -248,14 +246,14 @@ Public Class frmMain
                 File.Copy(msSourceFile, sTarget)
             End If
 
-            bResults = ServiceControl(Me.txtName.Text _
-                                      , ServiceFunction_enum.Install_e _
-                                      , Me _
-                                      , "" _
-                                      , sUserName _
-                                      , sPassword _
-                                      , Me.txtTitle.Text _
-                                      , Me.txtDescription.Text)
+            Call ServiceControl(Me.txtName.Text _
+                                , ServiceFunction_enum.Install_e _
+                                , Me _
+                                , "" _
+                                , sUserName _
+                                , sPassword _
+                                , Me.txtTitle.Text _
+                                , Me.txtDescription.Text)
 
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "cmdInstall_Click", ex.Message, Erl())
@@ -264,7 +262,7 @@ Public Class frmMain
 
     Private Sub cmdUnInstall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUnInstall.Click
         Try
-            Dim bResults As Boolean = ServiceControl(Me.txtName.Text, ServiceFunction_enum.UnInstall_e, Me, "", "", "", "", "")
+            Call ServiceControl(Me.txtName.Text, ServiceFunction_enum.UnInstall_e, Me, "", "", "", "", "")
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "cmdUnInstall_Click", ex.Message, Erl())
         End Try
