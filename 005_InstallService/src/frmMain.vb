@@ -180,7 +180,6 @@ Public Class frmMain
                     Me.lblServiceStatus.Text = "Running"
                     Me.lblServiceStatus.BackColor = Me.lblService.BackColor
                 Case Else
-                    Me.lblServiceStatus.Text = Me.lblServiceStatus.Text
                     Me.lblServiceStatus.BackColor = Drawing.Color.LightPink
             End Select
 
