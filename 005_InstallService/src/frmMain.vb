@@ -59,11 +59,10 @@ Public Class frmMain
             Catch ex As Exception
                 WriteToErrorLog(msModuleName, "frmMain_Load", ex.Message, Erl())
             End Try
-            Dim Color As System.Drawing.Color
 
             If File.Exists(msSourceFile) Then
-                ' Color is left at its default value, so SetStatus falls back to ButtonFace.
-                Call Me.SetStatus("All good", Color)
+                ' No colour is given, so SetStatus falls back to ButtonFace.
+                Call Me.SetStatus("All good")
             Else
                 Call Me.SetStatus("Missing source File.", Drawing.Color.LightPink)
             End If
@@ -117,8 +116,8 @@ Public Class frmMain
 
             ' Only the exact text "Yes" checks the box; a missing key or any other value leaves it
             ' unchecked.
-            Dim bLogOnAsUser As String = ReadIni("Settings", "LogOnAsUser", "No", sPathOfMyServiceINI)
-            Me.chkLogOnAsUser.Checked = (bLogOnAsUser = "Yes")
+            Dim sLogOnAsUser As String = ReadIni("Settings", "LogOnAsUser", "No", sPathOfMyServiceINI)
+            Me.chkLogOnAsUser.Checked = (sLogOnAsUser = "Yes")
             Me.txtUserName.Text = ReadIni("Settings", "User", "", sPathOfMyServiceINI)
             ' The password is stored encrypted by cmdSave_Click and must be read back with the
             ' matching DecryptString.
@@ -158,7 +157,7 @@ Public Class frmMain
             End If
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "cmdLoad_Click", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "ValidateInputs", ex.Message, Erl())
         End Try
     End Sub
 
@@ -171,7 +170,7 @@ Public Class frmMain
 
             ' This text is kept only for states other than Stopped and Running, such as pending
             ' states.
-            Me.lblServiceStatus.Text = ReturnServiceName(scEvbeVioServ.Status)
+            Me.lblServiceStatus.Text = ReturnServiceStatusName(scEvbeVioServ.Status)
 
             Select Case scEvbeVioServ.Status
                 Case ServiceControllerStatus.Stopped
@@ -181,7 +180,6 @@ Public Class frmMain
                     Me.lblServiceStatus.Text = "Running"
                     Me.lblServiceStatus.BackColor = Me.lblService.BackColor
                 Case Else
-                    Me.lblServiceStatus.Text = Me.lblServiceStatus.Text
                     Me.lblServiceStatus.BackColor = Drawing.Color.LightPink
             End Select
 
@@ -201,7 +199,7 @@ Public Class frmMain
         Try
             Me.Cursor = Cursors.WaitCursor
 
-            Dim bResults As Boolean = ServiceControl(Me.txtName.Text, ServiceFunction_enum.Stop_e, Me, "", "", "", "", "")
+            Call ServiceControl(Me.txtName.Text, ServiceFunction_enum.Stop_e, Me, "", "", "", "", "")
 
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "cmdStop_Click", ex.Message, Erl())
@@ -214,7 +212,7 @@ Public Class frmMain
         Try
             Me.Cursor = Cursors.WaitCursor
 
-            Dim bResults As Boolean = ServiceControl(Me.txtName.Text, ServiceFunction_enum.Start_e, Me, "", "", "", "", "")
+            Call ServiceControl(Me.txtName.Text, ServiceFunction_enum.Start_e, Me, "", "", "", "", "")
 
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "cmdStart_Click", ex.Message, Erl())
@@ -227,7 +225,6 @@ Public Class frmMain
 #Region "Install and UnInstall"
     Private Sub cmdInstall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdInstall.Click
         Try
-            Dim bResults As Boolean
             Dim sUserName As String = ""
             Dim sPassword As String = ""
 
@@ -248,14 +245,14 @@ Public Class frmMain
                 File.Copy(msSourceFile, sTarget)
             End If
 
-            bResults = ServiceControl(Me.txtName.Text _
-                                      , ServiceFunction_enum.Install_e _
-                                      , Me _
-                                      , "" _
-                                      , sUserName _
-                                      , sPassword _
-                                      , Me.txtTitle.Text _
-                                      , Me.txtDescription.Text)
+            Call ServiceControl(Me.txtName.Text _
+                                , ServiceFunction_enum.Install_e _
+                                , Me _
+                                , "" _
+                                , sUserName _
+                                , sPassword _
+                                , Me.txtTitle.Text _
+                                , Me.txtDescription.Text)
 
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "cmdInstall_Click", ex.Message, Erl())
@@ -264,7 +261,7 @@ Public Class frmMain
 
     Private Sub cmdUnInstall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUnInstall.Click
         Try
-            Dim bResults As Boolean = ServiceControl(Me.txtName.Text, ServiceFunction_enum.UnInstall_e, Me, "", "", "", "", "")
+            Call ServiceControl(Me.txtName.Text, ServiceFunction_enum.UnInstall_e, Me, "", "", "", "", "")
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "cmdUnInstall_Click", ex.Message, Erl())
         End Try
@@ -284,16 +281,15 @@ Public Class frmMain
             WriteIni("Settings", "ExeToLoad", Me.txtEXEToLoad.Text, sPathOfMyServiceINI)
 
             ' Writes exactly "Yes" or "No", the values cmdLoad_Click tests for.
-            Dim bLogOnAsUser As String = "Yes"
             Dim sLogOnAsUser As String = "No"
-            If Me.chkLogOnAsUser.Checked Then sLogOnAsUser = bLogOnAsUser
+            If Me.chkLogOnAsUser.Checked Then sLogOnAsUser = "Yes"
             WriteIni("Settings", "LogOnAsUser", sLogOnAsUser, sPathOfMyServiceINI)
             WriteIni("Settings", "User", Me.txtUserName.Text, sPathOfMyServiceINI)
             ' The password is saved encrypted, even when Log On As User is unchecked.
             WriteIni("Settings", "Password", EncryptString(Me.txtPassword.Text), sPathOfMyServiceINI)
 
         Catch ex As Exception
-            WriteToErrorLog(msModuleName, "cmdLoad_Click", ex.Message, Erl())
+            WriteToErrorLog(msModuleName, "cmdSave_Click", ex.Message, Erl())
         End Try
     End Sub
 
